@@ -76,6 +76,8 @@ Public Class App
                     .Code = rec("コード").ToString
                     If KanaNarrowToWide Then
                         .Name = KanaNarrowToKanaWide(rec("名称").ToString)
+                    Else
+                        .Name = rec("名称").ToString
                     End If
                 End With
             Loop
@@ -462,7 +464,7 @@ Public Class App
                             setting.Barcodes(5).Footer = rec("bar後付加6").ToString
                             setting.Barcodes(5).Order = CInt(rec("bar付加順6"))
                         End If
-                        If rec("bar付加7") >= 1 Then
+                        If rec("bar付加順7") >= 1 Then
                             setting.Barcodes(6).No = CInt(rec("barNo7"))
                             setting.Barcodes(6).Header = rec("bar前付加7").ToString
                             setting.Barcodes(6).Footer = rec("bar後付加7").ToString

@@ -6,6 +6,15 @@
     Inherits CALPSLibrary.App
 
     ''' <summary>
+    ''' ラベル種類 (LabelMainType): 1 combi, 2 master, 3 house.
+    ''' </summary>
+    Public Enum eLabelMainType
+        All = 1
+        MasterOnly = 2
+        HouseOnly = 3
+    End Enum
+
+    ''' <summary>
     ''' LabelItems.Add sets this to the collection key, or to an empty string when none was given.
     ''' Changing it later does not rekey the collection.
     ''' </summary>
