@@ -5,4 +5,4 @@ cd "$(dirname "$0")"
 dotnet build All.slnx -nologo -v q
 export MONO_IOMAP=all LANG=ja_JP.SJIS
 xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe \
-    tests/bin/Debug/Tests.dll -parallel none "$@"
+    tests/bin/Debug/Tests.dll -parallel none -noshadow "$@"

@@ -1,0 +1,39 @@
+Imports System.Windows.Forms
+
+Public Class DbUpdateTests
+
+    <Fact>
+    Public Sub Update_AddsTheSeventhBarcodeColumnsToBothFiles_AndASecondRunLeavesThemAlone()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "DbUpdate" & Guid.NewGuid().ToString("N"))
+        Dim lb As String = MakeSampleFolder(root)
+        Using form As New AircargoLabelDbUpdate.frmMain
+            form.Show()
+            Dim commit As Button = CType(form.Controls.Find("cmdCommit", True)(0), Button)
+            form.Controls.Find("txtFolder", True)(0).Text = lb
+
+            Assert.Equal({"データベースの構成の変更が完了しました。"}, Answering(AddressOf commit.PerformClick))
+            For Each db As String In {"LabelP.mdb", "lblSAVE.mdb"}
+                Dim columns As String = Sqlite(Path.Combine(lb, db),
+                    "SELECT group_concat(name) FROM (SELECT name FROM pragma_table_info('MST_コンビラベル') UNION ALL SELECT name FROM pragma_table_info('MST_ハウスラベル')) WHERE name LIKE '%7'")
+                Assert.Equal("bar前付加7,bar後付加7,bar付加順7,bar前付加7,bar後付加7,bar付加順7,barNo7", columns)
+            Next
+
+            Assert.Equal({"このPCのデータベースは既に構成が変更されています。"}, Answering(AddressOf commit.PerformClick))
+
+            form.Controls.Find("txtFolder", True)(0).Text = Path.Combine(root, "windir")
+            Assert.Equal({"指定したフォルダーにデータベースファイルが見つかりません。"}, Answering(AddressOf commit.PerformClick))
+            form.Controls.Find("txtFolder", True)(0).Text = Path.Combine(root, "none")
+            Assert.Equal({"指定したフォルダーが見つかりません。"}, Answering(AddressOf commit.PerformClick))
+        End Using
+        Directory.Delete(root, True)
+    End Sub
+
+    Private Shared Function Sqlite(db As String, sql As String) As String
+        Dim info As New ProcessStartInfo("sqlite3", $"""{db}"" ""{sql}""") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8}
+        Using p As Process = Process.Start(info)
+            Return p.StandardOutput.ReadToEnd().Trim()
+        End Using
+    End Function
+
+End Class
