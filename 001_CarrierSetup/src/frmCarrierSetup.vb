@@ -12,6 +12,18 @@ Public Class frmCarrierSetup
     Private mintStartMode As Integer
     Private mintResult As Integer
 
+    ' 起動モード（StartMode）: ImportMode は呼び出し元が ClApp を渡してから開く
+    Public Enum EnumStartMode
+        ImportMode = 1
+    End Enum
+
+    ' 取り込み結果（Result）: SetCarrierName の戻り値
+    Public Enum EnumCarrierSetupResult
+        Success = 1
+        ErrConnect = 2
+        Cancel = 3
+    End Enum
+
 
     Private Sub frmCarrierSetup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
