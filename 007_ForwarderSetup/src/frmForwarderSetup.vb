@@ -10,6 +10,19 @@ Public Class frmForwarderSetup
     Private mblnOK As Boolean = False
     Private mintStartMode As Integer
     Private mintResult As Integer
+
+    ' 起動モード（StartMode）: ImportMode は呼び出し元が ClApp を渡してから開く
+    Public Enum EnumStartMode
+        ImportMode = 1
+    End Enum
+
+    ' 取り込み結果（Result）: SetForwarderName の戻り値
+    Public Enum EnumForwarderSetupResult
+        Success = 1
+        ErrConnect = 2
+        Cancel = 3
+    End Enum
+
     Private mintPrinter As Integer
     Private Sub ForwarderSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strFile As String

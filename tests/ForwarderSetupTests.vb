@@ -1,0 +1,29 @@
+Imports System.Windows.Forms
+Imports CALPSLibrary
+
+' 007_ForwarderSetup: a forwarder file (.cf5) goes into the label folder's LabelP.mdb and its forms
+' into Form.
+Public Class ForwarderSetupTests
+
+    <Fact>
+    Public Sub Import_AddsTheForwarderWithItsLabelsAndForms()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "ForwarderSetup" & Guid.NewGuid().ToString("N"))
+        Dim lb As String = MakeSampleFolder(root)
+        Dim frm As New ForwarderSetup.frmForwarderSetup
+
+        ' As the program opens it (start mode 0), with the file and folder filled in.
+        frm.Show()
+        frm.Controls("txtFile").Text = Path.Combine(ProjectFolder(), "stubs", "samples", "forwarder", "OCN", "OCN.cf5")
+        frm.Controls("txtFolder").Text = lb
+        Assert.Equal({"OCN : オーシャン トランスポート を追加しました。"},
+                     Answering(Sub() CType(frm.Controls("cmdOK"), Button).PerformClick()))
+        Assert.True(frm.IsDisposed)
+
+        Dim app As New App With {.LBFolder = lb}
+        Assert.Equal("ｵｰｼｬﾝ ﾄﾗﾝｽﾎﾟｰﾄ", app.GetForwarders()("OCN").Name)
+        Assert.Equal({"コンビ標準", "マスタ標準", "ハウス標準"}, app.GetLabelItems("OCN").Cast(Of LabelItem).Select(Function(i) i.LabelName))
+        Assert.True(File.Exists(Path.Combine(lb, "Form", "OCNH1.frm")))
+        Directory.Delete(root, True)
+    End Sub
+
+End Class
