@@ -11,7 +11,7 @@
 
 QUEUES='Canon_LX-D5500(NE) Canon_LX-D5500'
 
-if ! lpstat -r 2>/dev/null | grep -q 'is running'; then
+if ! LC_ALL=C lpstat -r 2>/dev/null | grep -q 'is running'; then
     if [ "$(id -u)" -ne 0 ]; then
         echo "printers.sh: cupsd is not running; run this script as root" >&2
         exit 1
@@ -19,7 +19,7 @@ if ! lpstat -r 2>/dev/null | grep -q 'is running'; then
     mkdir -p /run/cups
     cupsd || exit 1
     i=0
-    until lpstat -r 2>/dev/null | grep -q 'is running'; do
+    until LC_ALL=C lpstat -r 2>/dev/null | grep -q 'is running'; do
         i=$((i + 1))
         if [ $i -gt 50 ]; then
             echo "printers.sh: cupsd did not start" >&2

@@ -273,14 +273,14 @@ Public Class frmMain
 
             ' LX-D5500 models use D5500DRV.ini in the Windows folder and the D5500 folder setting.
             ' LX 760 models use LX760drv.ini and their own folder setting.
-            Case App.LabelPrinters.CLP5500NE, App.LabelPrinters.CLP5500
+            Case App.LabelPrinters.D5500NE, App.LabelPrinters.D5500
                 strDriverFile = Environment.GetEnvironmentVariable("windir") & "\D5500DRV.ini"
                 strLBFolder = My.Settings.D5500lbPath
                 strFolderMsg = My.Resources.STR_MSG0021 & strLBFolder & My.Resources.STR_MSG0022
                 strErrorMsg = My.Resources.STR_MSG0023 & vbCrLf & vbCrLf & _
                         "(" & strLBFolder & ")"
 
-            Case App.LabelPrinters.CLP5500LX760NE, App.LabelPrinters.CLP5500LX760
+            Case App.LabelPrinters.LX760NE, App.LabelPrinters.LX760
                 strDriverFile = Environment.GetEnvironmentVariable("windir") & "\LX760drv.ini"
                 strLBFolder = My.Settings.LX760lbPath
                 strFolderMsg = My.Resources.STR_MSG0003 & strLBFolder & My.Resources.STR_MSG0004
@@ -333,22 +333,22 @@ Public Class frmMain
         If bolIsSuccess Then
             Select Case gobjClApp.Printer
 
-                Case App.LabelPrinters.CLP5500NE
+                Case App.LabelPrinters.D5500NE
                     My.Settings.D5500lbPath = gobjClApp.LBFolder
                     stlPrinterMode.Text = "LX-D5500(NE) モード"
                     mblnEnabledD5500 = True
 
-                Case App.LabelPrinters.CLP5500
+                Case App.LabelPrinters.D5500
                     My.Settings.D5500lbPath = gobjClApp.LBFolder
                     stlPrinterMode.Text = "LX-D5500 モード"
                     mblnEnabledD5500 = True
 
-                Case App.LabelPrinters.CLP5500LX760NE
+                Case App.LabelPrinters.LX760NE
                     My.Settings.LX760lbPath = gobjClApp.LBFolder
                     stlPrinterMode.Text = "LX 760(NE) モード"
                     mblnEnabledLX760 = True
 
-                Case App.LabelPrinters.CLP5500LX760
+                Case App.LabelPrinters.LX760
                     My.Settings.LX760lbPath = gobjClApp.LBFolder
                     stlPrinterMode.Text = "LX 760 モード"
                     mblnEnabledLX760 = True

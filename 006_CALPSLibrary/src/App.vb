@@ -12,6 +12,7 @@ Public Class App
         LX760 = 4
         P640LNE = 5
         P640L = 6
+        PanasonicPrinter = 7
     End Enum
 
     Private mcnLabelP As New OleDbConnection
