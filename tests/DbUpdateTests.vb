@@ -18,6 +18,19 @@ Public Class DbUpdateTests
                 Assert.Equal("bar前付加7,bar後付加7,bar付加順7,bar前付加7,bar後付加7,bar付加順7,barNo7", columns)
             Next
 
+            ' Now 005 writes a forwarder with seven barcodes, and 006 reads the seventh back.
+            Dim sky As String = Path.Combine(ProjectFolder(), "stubs", "samples", "forwarder", "SKY", "SKY.cf5")
+            Dim setup As New ForwarderSetupLibrary.ForwarderSetupLibrary
+            Using reader As New StreamReader(sky)
+                setup.Forwarder = CType(New Xml.Serialization.XmlSerializer(GetType(CALPSLibrary.Forwarder)).Deserialize(reader), CALPSLibrary.Forwarder)
+            End Using
+            Dim app As New CALPSLibrary.App With {.LBFolder = lb}
+            Assert.Equal(1, setup.SetForwarderName(app, sky))
+            app.GetForwarders()
+            Dim combi As CALPSLibrary.PrintSetting = app.GetPrintSetting(app.GetLabelItems("SKY")(1))
+            Assert.Equal(4, combi.Barcodes(CALPSLibrary.Barcode.enmBarcodes.PieceCount).Order)
+            Assert.True(combi.EnabledPieceNo)
+
             Assert.Equal({"このPCのデータベースは既に構成が変更されています。"}, Answering(AddressOf commit.PerformClick))
 
             form.Controls.Find("txtFolder", True)(0).Text = Path.Combine(root, "windir")
