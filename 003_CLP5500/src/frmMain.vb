@@ -457,6 +457,8 @@ Public Class frmMain
                 .SelectTab(strTabPageName)
             End With
 
+            ' 既にあるタブにはグリッドを重ねて作らない
+            If tbpFreightData.Controls(MSRT_FDGV) Is Nothing Then
             With dgeFreightDataGridView
                 objLabelItem = gobjClApp.LabelItems(intCount + 1)
                 ' The label item receives the start-up driver file and label folder before it goes
@@ -478,6 +480,7 @@ Public Class frmMain
                 .EnabledUnknownCarrier = My.Settings.EnabledUnknownCarrier
                 .Focus()
             End With
+            End If
             ' By now tscLabel has a selection, so this enables the commands.
             EnabledFormObjects = True
 
