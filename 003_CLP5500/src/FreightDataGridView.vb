@@ -1106,7 +1106,7 @@ Public Class FreightDataGridView
     End Function
     Public Function GetCmbForeColor(ByVal sValue As String) As String
         Dim objIniFile As clsIni
-        Dim sRtn As String = ""
+        Dim sRtn As String = Nothing                    ' 色なしは Nothing（印字色 0）
         Dim aryTemp() As String
 
         If sValue = Nothing Then
