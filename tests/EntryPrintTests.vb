@@ -155,7 +155,7 @@ Public Class EntryPrintTests
 
             Enter(grid, row, "MDestination1", "HKG")
             Enter(grid, row, "HPieces1", "2")
-            Validate(grid, row)
+            Leave(grid, row)
             Assert.Empty(grid.Rows(row).Cells.Cast(Of DataGridViewCell).Where(Function(c) c.Style.BackColor <> Color.Empty))
             Assert.Equal("1", grid.Rows(row).Cells("PrintTarget1").Tag)
             MainWindow.CloseMain(main)
@@ -296,7 +296,7 @@ Public Class EntryPrintTests
     ''' <summary>
     ''' Adds a row (as the import does: Mono shows a new row's cells blank and hands its first edit
     ''' to the program before the row exists), fills carrier, M/AWB No, M/仕向地, M/個数, House Name,
-    ''' H/AWB No, H/仕向地, colour and H/個数, and checks it as the grid does when a person leaves it.
+    ''' H/AWB No, H/仕向地, colour and H/個数, and leaves it.
     ''' </summary>
     Private Shared Function FillRow(grid As DataGridView, ParamArray values As String()) As Integer
         Dim row As Integer = grid.Rows.Add()
@@ -308,15 +308,19 @@ Public Class EntryPrintTests
                 Assert.Empty(Enter(grid, row, columns(index), values(index)))
             End If
         Next
-        Validate(grid, row)
+        Leave(grid, row)
         Return row
     End Function
 
     ''' <summary>
-    ''' Windows' grid raises RowValidated when the current row is left; Mono's never does.
+    ''' Goes from the row to the new row and back, as a person does when the row is done; the
+    ''' grid checks the row it leaves (RowValidated). (Mono's grid fails when a row is added while
+    ''' the current cell is in the new row, hence the way back.)
     ''' </summary>
-    Private Shared Sub Validate(grid As DataGridView, row As Integer)
-        GetType(DataGridView).GetMethod("OnRowValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(0, row)})
+    Private Shared Sub Leave(grid As DataGridView, row As Integer)
+        grid.CurrentCell = grid.Rows(row).Cells("PrintValue1")
+        grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells("PrintValue1")
+        grid.CurrentCell = grid.Rows(row).Cells("PrintValue1")
     End Sub
 
     ''' <summary>

@@ -55,4 +55,18 @@ Partial Public Class DataGridViewEx
         Return MyBase.ProcessRightKey(keyData)
     End Function
 
+    ''' <summary>
+    ''' Mono の DataGridView は RowValidated を発生させないため、Windows と同じく
+    ''' カレント行が別の行に移った時に、離れた行の RowValidated を発生させる。
+    ''' </summary>
+    Private mintLeftRow As Integer = -1
+    Protected Overrides Sub OnRowEnter(ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso mintLeftRow >= 0 _
+        AndAlso mintLeftRow <> e.RowIndex AndAlso mintLeftRow < RowCount Then
+            OnRowValidated(New System.Windows.Forms.DataGridViewCellEventArgs(0, mintLeftRow))
+        End If
+        mintLeftRow = e.RowIndex
+        MyBase.OnRowEnter(e)
+    End Sub
+
 End Class
