@@ -483,9 +483,9 @@ Public Class FreightDataGridView
                             Exit For
                         End If
 
-                        ' A header-only file has one record and an empty headerless file has none.
+                        ' A header-only or empty file has at most one record and an empty headerless file has none.
                         ' Either case also stops the remaining dropped files.
-                        If .EnabledHeader = True And FreightData.Count = 1 Then
+                        If .EnabledHeader = True And FreightData.Count <= 1 Then
                             MessageBox.Show(My.Resources.STR_MSG0026, My.Resources.STR_MSG0027, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Me.UseWaitCursor = False
                             Exit For

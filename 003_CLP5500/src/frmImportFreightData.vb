@@ -547,6 +547,8 @@ Public Class frmImportFreightData
             .Close()
 
         End With
+        ' 空のファイルや読めなかったファイルは見出しなしとして扱う（Nothing のままでは LBound/UBound が例外になる）
+        If Me.mstrHeaders Is Nothing Then Me.mstrHeaders = New String() {}
 
         Dim arrErrItems() As String = Nothing
 

@@ -828,10 +828,11 @@ Public Class frmMain
                         dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSRT_FDGV), FreightDataGridView)
                         arrImportData = dgeFreightDataGridView.ImportFreightData(fldImportDataFileDialog.FileName)
 
-                        ' With a header row, one entry means the file held only the header;
+                        ' With a header row, one entry (or none) means the file held only the header;
                         ' without one, zero entries means it was empty. In either case nothing is
-                        ' imported and blnIsSuccess stays False.
-                        If .EnabledHeader And arrImportData.Count = 1 Then
+                        ' imported and blnIsSuccess stays False. Nothing: a read failure, already reported.
+                        If arrImportData Is Nothing Then
+                        ElseIf .EnabledHeader And arrImportData.Count <= 1 Then
                             System.Windows.Forms.MessageBox.Show(My.Resources.STR_MSG0026, My.Resources.STR_MSG0027, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             UseWaitCursor = False
 
