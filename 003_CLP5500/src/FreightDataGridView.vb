@@ -1017,6 +1017,8 @@ Public Class FreightDataGridView
             Next
 
             dgeDataGridViewEx.Item(MSTR_COLOR, iRow) = cmbCell
+            ' Mono ではこの代入が差し替えでなく挿入になるので、後ろへずれた元のセルを外す
+            If dgeDataGridViewEx.Rows(iRow).Cells.Count > dgeDataGridViewEx.Columns.Count Then dgeDataGridViewEx.Rows(iRow).Cells.RemoveAt(dgeDataGridViewEx.Columns(MSTR_COLOR).Index + 1)
         End If
     End Sub
 
