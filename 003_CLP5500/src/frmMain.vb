@@ -1496,6 +1496,9 @@ Public Class frmMain
                 End Select
             End If
         End With
+        ' 閉じたダイアログを破棄する（Mono では、ダイアログが出したメッセージボックスの後始末が
+        ' 破棄されないダイアログのファイナライザーで例外になり、プログラムが落ちる）
+        frmFS.Dispose()
     End Sub
 
     Private Sub mnuToolCarrier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolCarrier.Click
@@ -1521,6 +1524,7 @@ Public Class frmMain
                 End Select
             End If
         End With
+        frmCS.Dispose()
     End Sub
 
     Private Sub mnuFavorites_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFavorites.Click
