@@ -11,7 +11,9 @@ static class D5500llb
     [STAThread]
     static void Main(string[] args)
     {
-        string folder = AppDomain.CurrentDomain.BaseDirectory;
+        // 003 starts it as LBFolder & "\D5500llb.exe"; under Mono that "\" stays in the path, so the
+        // folder is taken after turning it into "/" (BaseDirectory would be the folder above).
+        string folder = Path.GetDirectoryName(typeof(D5500llb).Assembly.Location.Replace('\\', '/'));
         string text = "D5500llb.exe (stand-in) started " + DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") +
                       (args.Length > 0 ? " " + string.Join(" ", args) : "");
         File.AppendAllText(Path.Combine(folder, "D5500llb.log"), text + Environment.NewLine);
