@@ -483,9 +483,9 @@ Public Class FreightDataGridView
                             Exit For
                         End If
 
-                        ' A header-only file has one record and an empty headerless file has none.
+                        ' A header-only or empty file has at most one record and an empty headerless file has none.
                         ' Either case also stops the remaining dropped files.
-                        If .EnabledHeader = True And FreightData.Count = 1 Then
+                        If .EnabledHeader = True And FreightData.Count <= 1 Then
                             MessageBox.Show(My.Resources.STR_MSG0026, My.Resources.STR_MSG0027, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Me.UseWaitCursor = False
                             Exit For
@@ -1017,6 +1017,8 @@ Public Class FreightDataGridView
             Next
 
             dgeDataGridViewEx.Item(MSTR_COLOR, iRow) = cmbCell
+            ' Mono ではこの代入が差し替えでなく挿入になるので、後ろへずれた元のセルを外す
+            If dgeDataGridViewEx.Rows(iRow).Cells.Count > dgeDataGridViewEx.Columns.Count Then dgeDataGridViewEx.Rows(iRow).Cells.RemoveAt(dgeDataGridViewEx.Columns(MSTR_COLOR).Index + 1)
         End If
     End Sub
 

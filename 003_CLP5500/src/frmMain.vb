@@ -831,10 +831,11 @@ Public Class frmMain
                         dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSRT_FDGV), FreightDataGridView)
                         arrImportData = dgeFreightDataGridView.ImportFreightData(fldImportDataFileDialog.FileName)
 
-                        ' With a header row, one entry means the file held only the header;
+                        ' With a header row, one entry (or none) means the file held only the header;
                         ' without one, zero entries means it was empty. In either case nothing is
-                        ' imported and blnIsSuccess stays False.
-                        If .EnabledHeader And arrImportData.Count = 1 Then
+                        ' imported and blnIsSuccess stays False. Nothing: a read failure, already reported.
+                        If arrImportData Is Nothing Then
+                        ElseIf .EnabledHeader And arrImportData.Count <= 1 Then
                             System.Windows.Forms.MessageBox.Show(My.Resources.STR_MSG0026, My.Resources.STR_MSG0027, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             UseWaitCursor = False
 
@@ -1498,6 +1499,9 @@ Public Class frmMain
                 End Select
             End If
         End With
+        ' 閉じたダイアログを破棄する（Mono では、ダイアログが出したメッセージボックスの後始末が
+        ' 破棄されないダイアログのファイナライザーで例外になり、プログラムが落ちる）
+        frmFS.Dispose()
     End Sub
 
     Private Sub mnuToolCarrier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolCarrier.Click
@@ -1523,6 +1527,7 @@ Public Class frmMain
                 End Select
             End If
         End With
+        frmCS.Dispose()
     End Sub
 
     Private Sub mnuFavorites_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFavorites.Click
