@@ -930,6 +930,9 @@ Public Class FreightDataGridView
             .Font = My.Settings.FreightDataFont
             .DefaultCellStyle.BackColor = My.Settings.ColorBody
             .ForeColor = My.Settings.FreightDataForeColor
+            ' Mono の DataGridView は Font と ForeColor をセルに渡さないので、行の既定スタイルにも設定する。
+            .RowsDefaultCellStyle.Font = .Font
+            .RowsDefaultCellStyle.ForeColor = .ForeColor
 
         End With
 
@@ -1174,6 +1177,21 @@ Public Class FreightDataGridView
             ' RowsDefaultCellStyle is set as well, so the rows use the new font.
             dgeDataGridViewEx.Font = mobjFreightDataFont
             dgeDataGridViewEx.RowsDefaultCellStyle.Font = mobjFreightDataFont
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' 入力データの文字色。frmMain が書式 > フォントの OK 後に開いている表へ設定する。
+    ''' </summary>
+    Friend Shadows Property ForeColor() As System.Drawing.Color
+        Get
+            mobjFreightDataColor = dgeDataGridViewEx.ForeColor
+            Return mobjFreightDataColor
+        End Get
+        Set(ByVal value As System.Drawing.Color)
+            mobjFreightDataColor = value
+            dgeDataGridViewEx.ForeColor = mobjFreightDataColor
+            dgeDataGridViewEx.RowsDefaultCellStyle.ForeColor = mobjFreightDataColor
         End Set
     End Property
 

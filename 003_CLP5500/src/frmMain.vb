@@ -457,6 +457,8 @@ Public Class frmMain
                 .SelectTab(strTabPageName)
             End With
 
+            ' 既存のタブはその表のまま使う（2つ目の表を重ねない）。
+            If tbpFreightData.Controls(MSRT_FDGV) Is Nothing Then
             With dgeFreightDataGridView
                 objLabelItem = gobjClApp.LabelItems(intCount + 1)
                 ' The label item receives the start-up driver file and label folder before it goes
@@ -478,6 +480,7 @@ Public Class frmMain
                 .EnabledUnknownCarrier = My.Settings.EnabledUnknownCarrier
                 .Focus()
             End With
+            End If
             ' By now tscLabel has a selection, so this enables the commands.
             EnabledFormObjects = True
 
@@ -993,6 +996,8 @@ Public Class frmMain
         ' sorted order wins.
         Dim strValue As String() = Split(tscFavorites.Text, MSTR_LABEL_SPRIT)
 
+        ' Mono は選択中の項目を削除したときにも -1 でここを呼ぶ（Windows は呼ばない）。
+        If tscFavorites.SelectedIndex < 0 Then Exit Sub
 
         For intCount = 0 To tscRequest.Items.Count - 1
             If tscRequest.Items(intCount).Substring(0, Len(strValue(0))) = strValue(0) Then
@@ -1187,6 +1192,7 @@ Public Class frmMain
 
                 gobjClApp.LBFolder = .txtD5500lbPath.Text
                 My.Settings.FixedForwader = .chkFixedForwarder.Checked
+                mnuViewFixedForwarder.Checked = My.Settings.FixedForwader
 
                 My.Settings.UpperItems = .chkUpperDestination.Checked
                 My.Settings.DefaultPrintValue = .chkDefaultPrintValue.Checked
@@ -1416,7 +1422,7 @@ Public Class frmMain
                 dgeFreightDataGridView.FreightDataFont = My.Settings.FreightDataFont
                 dgeFreightDataGridView.ForeColor = My.Settings.FreightDataForeColor
 
-                dgeFreightDataGridView.dgeFreightData.Refresh()
+                dgeFreightDataGridView.dgeDataGridViewEx.Refresh()
             Next
 
         End If
@@ -1437,7 +1443,7 @@ Public Class frmMain
 
                 dgeFreightDataGridView.CellBackColor = My.Settings.ColorBody
 
-                dgeFreightDataGridView.dgeFreightData.Refresh()
+                dgeFreightDataGridView.dgeDataGridViewEx.Refresh()
             Next
 
         End If
