@@ -997,6 +997,8 @@ Public Class frmMain
         ' sorted order wins.
         Dim strValue As String() = Split(tscFavorites.Text, MSTR_LABEL_SPRIT)
 
+        ' Mono は選択中の項目を削除したときにも -1 でここを呼ぶ（Windows は呼ばない）。
+        If tscFavorites.SelectedIndex < 0 Then Exit Sub
 
         For intCount = 0 To tscRequest.Items.Count - 1
             If tscRequest.Items(intCount).Substring(0, Len(strValue(0))) = strValue(0) Then
@@ -1191,6 +1193,7 @@ Public Class frmMain
 
                 gobjClApp.LBFolder = .txtD5500lbPath.Text
                 My.Settings.FixedForwader = .chkFixedForwarder.Checked
+                mnuViewFixedForwarder.Checked = My.Settings.FixedForwader
 
                 My.Settings.UpperItems = .chkUpperDestination.Checked
                 My.Settings.DefaultPrintValue = .chkDefaultPrintValue.Checked
@@ -1420,7 +1423,7 @@ Public Class frmMain
                 dgeFreightDataGridView.FreightDataFont = My.Settings.FreightDataFont
                 dgeFreightDataGridView.ForeColor = My.Settings.FreightDataForeColor
 
-                dgeFreightDataGridView.dgeFreightData.Refresh()
+                dgeFreightDataGridView.dgeDataGridViewEx.Refresh()
             Next
 
         End If
@@ -1441,7 +1444,7 @@ Public Class frmMain
 
                 dgeFreightDataGridView.CellBackColor = My.Settings.ColorBody
 
-                dgeFreightDataGridView.dgeFreightData.Refresh()
+                dgeFreightDataGridView.dgeDataGridViewEx.Refresh()
             Next
 
         End If
