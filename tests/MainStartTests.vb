@@ -60,7 +60,7 @@ Public Module MainWindow
     ''' <summary>
     ''' Makes a fresh sample under root (label folder root\D5500LB, driver folder root\windir),
     ''' points windir at it, starts the CUPS stand-in printers and
-    ''' forgets the printer and label folder chosen before, as on a first start.
+    ''' puts every setting back to its default, as on a first start.
     ''' </summary>
     Public Function PrepareMain(root As String) As String
         Dim lb As String = MakeSampleFolder(root)
@@ -78,9 +78,7 @@ Public Module MainWindow
         End Using
         Dim settings As ApplicationSettingsBase = CType(GetType(CLP5500.frmMain).Assembly.GetType("CLP5500.My.MySettings") _
             .GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ApplicationSettingsBase)
-        settings("UsePrinterType") = 0
-        settings("UsePrinterName") = ""
-        settings("D5500lbPath") = "C:\D5500LB"
+        settings.Reset()
         Return lb
     End Function
 
