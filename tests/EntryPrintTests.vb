@@ -290,6 +290,7 @@ Public Class EntryPrintTests
                 grid.EditingControl.Text = text
                 grid.NotifyCurrentCellDirty(True)
                 If Not grid.EndEdit() Then grid.CancelEdit()
+                Application.DoEvents()
             End Sub)
     End Function
 

@@ -60,13 +60,26 @@ Partial Public Class DataGridViewEx
     ''' カレント行が別の行に移った時に、離れた行の RowValidated を発生させる。
     ''' </summary>
     Private mintLeftRow As Integer = -1
+    Private Shared ReadOnly mblnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Protected Overrides Sub OnRowEnter(ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso mintLeftRow >= 0 _
+        If mblnMono AndAlso mintLeftRow >= 0 _
         AndAlso mintLeftRow <> e.RowIndex AndAlso mintLeftRow < RowCount Then
             OnRowValidated(New System.Windows.Forms.DataGridViewCellEventArgs(0, mintLeftRow))
         End If
         mintLeftRow = e.RowIndex
         MyBase.OnRowEnter(e)
+    End Sub
+
+    ''' <summary>
+    ''' Mono の DataGridView は編集した値をセルに入れる前に CellEndEdit を発生させるため、
+    ''' Windows と同じく値が入ってから発生させる。
+    ''' </summary>
+    Protected Overrides Sub OnCellEndEdit(ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+        If mblnMono AndAlso IsHandleCreated Then
+            BeginInvoke(New Action(Sub() MyBase.OnCellEndEdit(e)))
+        Else
+            MyBase.OnCellEndEdit(e)
+        End If
     End Sub
 
 End Class

@@ -569,6 +569,8 @@ Public Class FreightDataGridView
     Private Sub dgeDataGridViewEx_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgeDataGridViewEx.KeyDown
         Dim intAirlineMethod As Integer = mobjLabelItem.PrintSetting.AirlineMethod
 
+        ' Mono では開いたばかりの表にカレントセルがないままキーが届く
+        If dgeDataGridViewEx.CurrentCell Is Nothing Then Exit Sub
         With dgeDataGridViewEx
             Dim intCurrentRowIndex As Integer = .CurrentRow.Index
             Dim intCurrentColumnIndex As Integer = .CurrentCell.ColumnIndex
