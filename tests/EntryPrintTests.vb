@@ -22,7 +22,7 @@ Public Class EntryPrintTests
             Assert.Equal({"PrintTarget1", "Printed1", "CarrierLogo1", "Airline1", "AirlineCode1", "MAWBNo1", "MDestination1", "MPieces1",
                           "HouseName1", "HAWBNo1", "HDestination1", "Color1", "HPieces1", "PrintValue1"}, VisibleColumns(main))
 
-            MenuItem(main, "mnuViewInputSetting").PerformClick()
+            MainWindow.MenuItem(main, "mnuViewInputSetting").PerformClick()
             Dim settings As Form = Application.OpenForms("frmInputSetting")
             Assert.Equal({"コンビ1", "ABCC1.frm", "ABC", "Airline(2Letter)", "する（1箇所）"},
                          {"txtInputType", "txtFile", "txtHouseName", "txtAirlineMethod", "txtEnabledColor"}.Select(Function(name) settings.Controls.Find(name, True)(0).Text))
@@ -96,7 +96,7 @@ Public Class EntryPrintTests
             ' A colour cleared with the list's blank entry.
             Dim second As Integer = FillRow(grid, "NH", "20000002", "SIN", "1", "ABC", "00000070", "SIN", "", "1")
             ' The menu shows only while Ctrl+Shift+Alt are held over the menu bar; its item opens the viewer.
-            MenuItem(main, "mnuDevelopmentViewer").PerformClick()
+            MainWindow.MenuItem(main, "mnuDevelopmentViewer").PerformClick()
             Dim viewer As Form = Application.OpenForms("frmViewer")
 
             Dim sent As String = Appended(Sub() Assert.Empty(Answering(AddressOf MainWindow.MainItem(Of ToolStripItem)(main, "tsbPrint").PerformClick)))
@@ -122,7 +122,7 @@ Public Class EntryPrintTests
     Public Sub Console_SendsATypedCommandToThePrinter_OrAsTextToItsQueue()
         Dim root As String = NewRoot()
         Using main As CLP5500.frmMain = MainWindow.StartMain(root)
-            MenuItem(main, "mnuDevelopmentConsole").PerformClick()
+            MainWindow.MenuItem(main, "mnuDevelopmentConsole").PerformClick()
             Dim console As Form = Application.OpenForms("frmConsole")
             CType(console.Controls.Find("cmbPrinter", True)(0), ComboBox).SelectedItem = Printer
             console.Controls.Find("txtCommand", True)(0).Text = "|FCONSOLE.frm"
@@ -246,24 +246,8 @@ Public Class EntryPrintTests
     ''' </summary>
     Private Shared Sub OpenLabel(main As CLP5500.frmMain, label As String)
         MainWindow.MainItem(Of ToolStripComboBox)(main, "tscRequest").SelectedIndex = 0
-        MenuItem(main, "mnuLabelLabel").DropDownItems.Cast(Of ToolStripItem).First(Function(item) item.Text = label).PerformClick()
+        MainWindow.MenuItem(main, "mnuLabelLabel").DropDownItems.Cast(Of ToolStripItem).First(Function(item) item.Text = label).PerformClick()
     End Sub
-
-    ''' <summary>
-    ''' The menu item of the main window with that name.
-    ''' </summary>
-    Private Shared Function MenuItem(main As CLP5500.frmMain, name As String) As ToolStripMenuItem
-        Dim pending As New Queue(Of ToolStripItem)(CType(main.Controls.Find("mspMain", True)(0), MenuStrip).Items.Cast(Of ToolStripItem))
-        Do While pending.Count > 0
-            Dim item As ToolStripMenuItem = TryCast(pending.Dequeue(), ToolStripMenuItem)
-            If item Is Nothing Then Continue Do
-            If item.Name = name Then Return item
-            For Each child As ToolStripItem In item.DropDownItems
-                pending.Enqueue(child)
-            Next
-        Loop
-        Throw New ArgumentException(name)
-    End Function
 
     Private Shared Function TheGrid(main As CLP5500.frmMain) As DataGridView
         Dim tabs As TabControl = CType(main.Controls.Find("tabMain", True)(0), TabControl)
@@ -338,7 +322,7 @@ Public Class EntryPrintTests
                     CType(options.Controls.Find("OK_Button", True)(0), Button).PerformClick()
                 End Sub
             timer.Start()
-            MenuItem(main, "mnuToolOptions").PerformClick()
+            MainWindow.MenuItem(main, "mnuToolOptions").PerformClick()
         End Using
     End Sub
 

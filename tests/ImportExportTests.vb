@@ -34,7 +34,7 @@ Public Class ImportExportTests
         Dim asked As New List(Of String)
         Dim shown As List(Of String) = Nothing
         Dim texts As List(Of String) = Answering(
-            Sub() shown = Handling(Sub() MenuItem(main, "mnuFileImport").PerformClick(),
+            Sub() shown = Handling(Sub() MainWindow.MenuItem(main, "mnuFileImport").PerformClick(),
                 Sub(dialog)
                     If ChooseFile(dialog, csv) Then Return
                     If dialog.Name = "frmImportFreightData" Then OkWithHeader(dialog, True)
@@ -116,7 +116,7 @@ Public Class ImportExportTests
 
         Dim out As String = Path.Combine(mstrRoot, "out.csv")
         Dim texts As List(Of String) = Answering(
-            Sub() Handling(Sub() MenuItem(main, "mnuFileExport").PerformClick(),
+            Sub() Handling(Sub() MainWindow.MenuItem(main, "mnuFileExport").PerformClick(),
                 Sub(dialog)
                     If ChooseFile(dialog, out) Then Return
                     If dialog.Name = "frmExportFreightData" Then OkWithHeader(dialog, True)
@@ -134,7 +134,7 @@ Public Class ImportExportTests
     Public Sub InputSettingButton_StartsTheLabelSoftwareOfThePrinterType()
         Dim main As CLP5500.frmMain = MainWindow.StartMain(mstrRoot)
         OpenLabel(main, 0, "コンビ標準")
-        MenuItem(main, "mnuViewInputSetting").PerformClick()
+        MainWindow.MenuItem(main, "mnuViewInputSetting").PerformClick()
         Dim setting As Form = Application.OpenForms.Cast(Of Form).First(Function(f) f.Name = "frmInputSetting")
         Click(setting, "cmdShell")
 
@@ -172,12 +172,12 @@ Public Class ImportExportTests
 
         ' No file: the dialog's own message (under Mono its OK button closes it all the same).
         Assert.Equal({"キャリア定義ファイルを選択してください。"},
-                     Answering(Sub() Handling(Sub() MenuItem(main, "mnuToolCarrier").PerformClick(), answer)))
+                     Answering(Sub() Handling(Sub() MainWindow.MenuItem(main, "mnuToolCarrier").PerformClick(), answer)))
         Assert.Equal({"OZ-988 : アシアナ航空 を追加しました。"},
-                     Answering(Sub() Handling(Sub() MenuItem(main, "mnuToolCarrier").PerformClick(), answer)))
+                     Answering(Sub() Handling(Sub() MainWindow.MenuItem(main, "mnuToolCarrier").PerformClick(), answer)))
         Assert.Equal({"OCN : オーシャン トランスポート を追加しました。",
                       "OCN : オーシャン トランスポート を使用するには CLP5500 を再起動してください。"},
-                     Answering(Sub() Handling(Sub() MenuItem(main, "mnuToolForwarder").PerformClick(), answer)))
+                     Answering(Sub() Handling(Sub() MainWindow.MenuItem(main, "mnuToolForwarder").PerformClick(), answer)))
         Assert.Equal(Enumerable.Repeat(Path.Combine(mstrRoot, "D5500LB"), 3), folders)
         MainWindow.CloseMain(main)
     End Sub
@@ -187,11 +187,11 @@ Public Class ImportExportTests
         Dim main As CLP5500.frmMain = MainWindow.StartMain(mstrRoot)
         MainWindow.MainItem(Of ToolStripComboBox)(main, "tscRequest").SelectedIndex = 1
         ' The menu shows while Ctrl, Shift and Alt are held over the menu bar.
-        Dim development As ToolStripMenuItem = MenuItem(main, "mnuDevelopment")
+        Dim development As ToolStripMenuItem = MainWindow.MenuItem(main, "mnuDevelopment")
         development.Visible = True
         development.PerformClick()
         Dim cf5 As String = Path.Combine(mstrRoot, "XYZ.cf5")
-        Assert.Empty(Answering(Sub() Handling(Sub() MenuItem(main, "mnuDevelopmentExport").PerformClick(),
+        Assert.Empty(Answering(Sub() Handling(Sub() MainWindow.MenuItem(main, "mnuDevelopmentExport").PerformClick(),
                                               Sub(dialog) ChooseFile(dialog, cf5))))
 
         Dim forwarder As CALPSLibrary.Forwarder
@@ -221,7 +221,7 @@ Public Class ImportExportTests
     ''' </summary>
     Private Shared Function ImportByMenu(main As Form, csv As String, header As Boolean) As List(Of String)
         Return Answering(
-            Sub() Handling(Sub() MenuItem(main, "mnuFileImport").PerformClick(),
+            Sub() Handling(Sub() MainWindow.MenuItem(main, "mnuFileImport").PerformClick(),
                 Sub(dialog)
                     If ChooseFile(dialog, csv) Then Return
                     If dialog.Name = "frmImportFreightData" Then
@@ -271,18 +271,6 @@ Public Class ImportExportTests
         CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fileDialog), ComboBox).Text = file
         CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fileDialog), Button).PerformClick()
         Return True
-    End Function
-
-    ''' <summary>
-    ''' The menu item of the main window with that name, at any depth of the menus.
-    ''' </summary>
-    Private Shared Function MenuItem(main As Form, name As String) As ToolStripMenuItem
-        Dim pending As New Queue(Of ToolStripItem)(CType(main.Controls.Find("mspMain", True)(0), MenuStrip).Items.Cast(Of ToolStripItem))
-        Do Until pending.Peek().Name = name
-            Dim item As ToolStripItem = pending.Dequeue()
-            If TypeOf item Is ToolStripDropDownItem Then CType(item, ToolStripDropDownItem).DropDownItems.Cast(Of ToolStripItem).ToList().ForEach(AddressOf pending.Enqueue)
-        Loop
-        Return CType(pending.Peek(), ToolStripMenuItem)
     End Function
 
     ''' <summary>

@@ -151,4 +151,20 @@ Public Module MainWindow
         Throw New ArgumentException(name)
     End Function
 
+    ''' <summary>
+    ''' The menu item of the main window with that name.
+    ''' </summary>
+    Public Function MenuItem(main As Form, name As String) As ToolStripMenuItem
+        Dim pending As New Queue(Of ToolStripItem)(CType(main.Controls.Find("mspMain", True)(0), MenuStrip).Items.Cast(Of ToolStripItem))
+        Do While pending.Count > 0
+            Dim item As ToolStripMenuItem = TryCast(pending.Dequeue(), ToolStripMenuItem)
+            If item Is Nothing Then Continue Do
+            If item.Name = name Then Return item
+            For Each child As ToolStripItem In item.DropDownItems
+                pending.Enqueue(child)
+            Next
+        Loop
+        Throw New ArgumentException(name)
+    End Function
+
 End Module
