@@ -1209,6 +1209,8 @@ Public Class frmMain
                 Next
             End If
         End With
+        ' 閉じたダイアログを破棄する（フォルダー選択とメッセージボックスの後始末、frmFS と同じ）
+        frmOptions.Dispose()
     End Sub
 
     Private Sub mnuEditCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditCut.Click
