@@ -40,12 +40,18 @@ Public Class EntryPrintTests
             Assert.Equal("ハウスULD16", MainWindow.MainItem(Of ToolStripComboBox)(main, "tscLabel").Text)
             Assert.Equal(1, tabs.SelectedTab.Controls.Count)
 
-            ' (Mono's tab control fails when the selected last tab of several closes: the first closes here.)
-            tabs.SelectedIndex = 0
+            ' Closing the selected last tab selects the one left, shows its grid and its label.
+            Dim help As Control = main.Controls.Find("pctHowto", True)(0)
             MainWindow.MainItem(Of ToolStripItem)(main, "tsbCloseTab").PerformClick()
+            Assert.Equal({1, 0}, {tabs.TabCount, tabs.SelectedIndex})
+            Assert.True(TheGrid(main).Visible)
+            Assert.Equal("コンビ標準", MainWindow.MainItem(Of ToolStripComboBox)(main, "tscLabel").Text)
+            Assert.False(help.Visible)
+            ' Closing the only tab clears the lists and shows the help picture.
             MainWindow.MainItem(Of ToolStripItem)(main, "tsbCloseTab").PerformClick()
             Assert.Equal(0, tabs.TabCount)
             Assert.Equal({-1, -1, -1}, {"tscRequest", "tscForm", "tscLabel"}.Select(Function(name) MainWindow.MainItem(Of ToolStripComboBox)(main, name).SelectedIndex))
+            Assert.True(help.Visible)
             MainWindow.CloseMain(main)
         End Using
         Directory.Delete(root, True)

@@ -899,7 +899,18 @@ Public Class frmMain
 
     Private Sub tsbCloseTab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCloseTab.Click
         ' Disposing the page removes it from tabMain and raises ControlRemoved.
-        tabMain.SelectedTab.Dispose()
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            ' Mono のタブコントロールは、選択中のページを外しても残るページを表示せず、フォーカスのある
+            ' ページでは例外になり、ControlRemoved を外した後のページ数で呼ぶ。Windows と同じく先頭に
+            ' 残るタブを先に選び、フォーカスをページの外に出してから外す。
+            Dim tabClosing As TabPage = tabMain.SelectedTab
+            ActiveControl = tabMain
+            If tabMain.TabCount > 1 Then tabMain.SelectedIndex = If(tabMain.SelectedIndex = 0, 1, 0)
+            tabClosing.Dispose()
+            If tabMain.TabCount > 0 Then pctHowto.Visible = False
+        Else
+            tabMain.SelectedTab.Dispose()
+        End If
 
         ' After the last tab closes, the three combos are cleared so no stale selection remains.
         If tabMain.TabPages.Count > 0 Then
