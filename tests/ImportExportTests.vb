@@ -185,12 +185,12 @@ Public Class ImportExportTests
     <Fact>
     Public Sub DevelopmentExport_WritesTheChosenForwarderWithItsLabels()
         Dim main As CLP5500.frmMain = MainWindow.StartMain(mstrRoot)
-        MainWindow.MainItem(Of ToolStripComboBox)(main, "tscRequest").SelectedIndex = 1
+        MainWindow.MainItem(Of ToolStripComboBox)(main, "tscRequest").SelectedIndex = 0
         ' The menu shows while Ctrl, Shift and Alt are held over the menu bar.
         Dim development As ToolStripMenuItem = MainWindow.MenuItem(main, "mnuDevelopment")
         development.Visible = True
         development.PerformClick()
-        Dim cf5 As String = Path.Combine(mstrRoot, "XYZ.cf5")
+        Dim cf5 As String = Path.Combine(mstrRoot, "ABC.cf5")
         Assert.Empty(Answering(Sub() Handling(Sub() MainWindow.MenuItem(main, "mnuDevelopmentExport").PerformClick(),
                                               Sub(dialog) ChooseFile(dialog, cf5))))
 
@@ -198,9 +198,11 @@ Public Class ImportExportTests
         Using stream As FileStream = File.OpenRead(cf5)
             forwarder = CType(New XmlSerializer(GetType(CALPSLibrary.Forwarder)).Deserialize(stream), CALPSLibrary.Forwarder)
         End Using
-        Assert.Equal("XYZ", forwarder.Code)
+        Assert.Equal("ABC", forwarder.Code)
         Assert.Equal(MainWindow.MainItem(Of ToolStripComboBox)(main, "tscLabel").Items.Cast(Of String)(), forwarder.PrintSetting.Select(Function(s) s.Label))
-        Assert.Equal("XYZC2.frm", forwarder.PrintSetting(1).File)
+        Assert.Equal("ABCC2.frm", forwarder.PrintSetting(1).File)
+        ' The second colour flag (fSelCol2) of コンビ呼出名 and ハウス標準 only.
+        Assert.Equal({"コンビ呼出名", "ハウス標準"}, forwarder.PrintSetting.Where(Function(s) s.EnabledColor2).Select(Function(s) s.Label))
         MainWindow.CloseMain(main)
     End Sub
 

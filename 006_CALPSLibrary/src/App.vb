@@ -405,6 +405,7 @@ Public Class App
                         If IsDBNull(rec("HouseName")) = False Then setting.HouseName = rec("HouseName").ToString
                         setting.CheckHAWBNo = rec("fHAirWno")
                         setting.EnabledColor = rec("fSelCol")
+                        setting.EnabledColor2 = rec("fSelCol2")
                         setting.EnabledDevPieces = rec("fSNumPice")
                     End If
 
