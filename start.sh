@@ -3,6 +3,8 @@
 #   ./start.sh 001|003|004|007 [arguments for the program]
 # The stand-in label folder and driver folder are made once under $SAMPLE (default ~/D5500).
 set -euo pipefail
+# A file argument goes on as an absolute path, as Windows hands it from a file association or dialog.
+for a in "$@"; do [ -f "$a" ] && a=$(realpath "$a"); set -- "$@" "$a"; shift; done
 cd "$(dirname "$0")"
 case "${1:-}" in
     001) exe=001_CarrierSetup/src/bin/Debug/CarrierSetup.exe ;;
