@@ -62,14 +62,20 @@ Public Class EntryPrintTests
         Dim root As String = NewRoot()
         Using main As CLP5500.frmMain = MainWindow.StartMain(root)
             OpenLabel(main, "コンビ標準")
+            Application.DoEvents()
             Dim grid As DataGridView = TheGrid(main)
-            Dim row As Integer = grid.Rows.Add()
-            ' The colour list of the next new row is the driver file's [Distination] section.
-            Assert.Equal({"", "RED", "BLUE", "GREEN", "YELLOW", "PINK"},
-                         CType(grid.Rows(grid.NewRowIndex).Cells("Color1"), DataGridViewComboBoxCell).Items.Cast(Of String))
+            ' Typed into the new row, the row keeps the label's House Name, the status images and,
+            ' as its colour list, the driver file's [Distination] section; the next new row has them.
+            Dim row As Integer = grid.NewRowIndex
+            Assert.Empty(Enter(grid, row, "Airline1", "jl"))
+            Assert.Equal("ABC", Cell(grid, row, "HouseName1"))
+            Assert.True(TypeOf grid.Rows(row).Cells("Printed1").Value Is Bitmap)
+            For Each index As Integer In {row, grid.NewRowIndex}
+                Assert.Equal({"", "RED", "BLUE", "GREEN", "YELLOW", "PINK"},
+                             CType(grid.Rows(index).Cells("Color1"), DataGridViewComboBoxCell).Items.Cast(Of String))
+            Next
 
             Assert.Equal({"キャリアが見つかりません。"}, Enter(grid, row, "Airline1", "zz"))
-            Assert.Empty(Enter(grid, row, "Airline1", "jl"))
             Assert.Equal({"JL", "131"}, {Cell(grid, row, "Airline1"), Cell(grid, row, "AirlineCode1")})
             Assert.Equal(New Size(64, 32), CType(grid.Rows(row).Cells("CarrierLogo1").Value, Image).Size)
             Enter(grid, row, "AirlineCode1", "205")

@@ -73,10 +73,16 @@ Partial Public Class DataGridViewEx
     ''' <summary>
     ''' Mono の DataGridView は編集した値をセルに入れる前に CellEndEdit を発生させるため、
     ''' Windows と同じく値が入ってから発生させる。
+    ''' 新しい行の編集を確定した時は、Mono が RowsAdded なしで作る次の新しい行について、
+    ''' Windows と同じく先に RowsAdded を発生させる。
     ''' </summary>
     Protected Overrides Sub OnCellEndEdit(ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         If mblnMono AndAlso IsHandleCreated Then
-            BeginInvoke(New Action(Sub() MyBase.OnCellEndEdit(e)))
+            Dim blnNewRow As Boolean = e.RowIndex = NewRowIndex
+            BeginInvoke(New Action(Sub()
+                                       If blnNewRow Then OnRowsAdded(New System.Windows.Forms.DataGridViewRowsAddedEventArgs(NewRowIndex, 1))
+                                       MyBase.OnCellEndEdit(e)
+                                   End Sub))
         Else
             MyBase.OnCellEndEdit(e)
         End If

@@ -668,6 +668,14 @@ Public Class FreightDataGridView
     End Sub
 
     ''' <summary>
+    ''' Mono の DataGridView はハンドルを作った後で新しい行を作り直し、設定した初期値がなくなるので、
+    ''' 作り直した新しい行に初期値を設定する。
+    ''' </summary>
+    Private Sub dgeDataGridViewEx_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgeDataGridViewEx.HandleCreated
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then dgeDataGridViewEx.BeginInvoke(New Action(Sub() InitializeFreightData(dgeDataGridViewEx.NewRowIndex)))
+    End Sub
+
+    ''' <summary>
     ''' Runs each time focus leaves the control after validation, so the column layout is written to
     ''' disk that often.
     ''' </summary>
