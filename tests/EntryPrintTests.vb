@@ -61,6 +61,9 @@ Public Class EntryPrintTests
     Public Sub EnterRows_TheCarrierFillsItsCodeAndLogo_AndTheCellsRefuseWhatTheLabelDisallows()
         Dim root As String = NewRoot()
         Using main As CLP5500.frmMain = MainWindow.StartMain(root)
+            ' A carrier whose driver file entries hold a code and no logo.
+            Dim ini As String = Path.Combine(root, "windir", "D5500DRV.ini")
+            File.WriteAllText(ini, File.ReadAllText(ini).Replace("[AIRLINE]" & vbLf, "[AIRLINE]" & vbLf & "SQ=618" & vbLf).Replace("[AIRLINECODE]" & vbLf, "[AIRLINECODE]" & vbLf & "618=SQ" & vbLf))
             OpenLabel(main, "コンビ標準")
             Application.DoEvents()
             Dim grid As DataGridView = TheGrid(main)
@@ -80,6 +83,10 @@ Public Class EntryPrintTests
             Assert.Equal(New Size(64, 32), CType(grid.Rows(row).Cells("CarrierLogo1").Value, Image).Size)
             Enter(grid, row, "AirlineCode1", "205")
             Assert.Equal("NH", Cell(grid, row, "Airline1"))
+            Assert.Empty(Enter(grid, row, "Airline1", "sq"))
+            Assert.Equal("618", Cell(grid, row, "AirlineCode1"))
+            Enter(grid, row, "AirlineCode1", "618")
+            Assert.Equal("SQ", Cell(grid, row, "Airline1"))
 
             Assert.Equal({"Air Waybill Numberが正しくありません。"}, Enter(grid, row, "MAWBNo1", "12345670"))
             Assert.Empty(Enter(grid, row, "MAWBNo1", "12345675"))
@@ -180,12 +187,13 @@ Public Class EntryPrintTests
         Dim module1 As Type = GetType(CLP5500.frmMain).Assembly.GetType("CLP5500.mdlMain")
         Dim seven = Function(number As String) CBool(module1.GetMethod("CheckSeven").Invoke(Nothing, {number}))
         Dim quararia = Function(number As String) CBool(module1.GetMethod("CheckSevenQUARARIA").Invoke(Nothing, {number, "ABCH"}))
-        ' CheckSeven: the first seven digits mod 7 against the eighth (1234567 mod 7 = 5).
-        Assert.Equal({True, False, False, True}, {"12345675", "12345670", "1234567A", "00000000"}.Select(seven))
+        ' CheckSeven: the first seven digits mod 7 against the eighth (1234567 mod 7 = 5); a shorter
+        ' number fails.
+        Assert.Equal({True, False, False, True, False}, {"12345675", "12345670", "1234567A", "00000000", "1234567"}.Select(seven))
         ' CheckSevenQUARARIA: blank passes; 7 characters check the first six (123456 mod 7 = 4), 8
-        ' characters skip the first; other lengths fail.
-        Assert.Equal({True, True, False, True, False, False, False},
-                     {"", "1234564", "1234565", "91234564", "12345645", "123456", "123456400"}.Select(quararia))
+        ' characters skip the first; other lengths, and letters among the checked digits, fail.
+        Assert.Equal({True, True, False, True, False, False, False, False, False},
+                     {"", "1234564", "1234565", "91234564", "12345645", "123456", "123456400", "1234A64", "91234A64"}.Select(quararia))
 
         Dim root As String = NewRoot()
         Using main As CLP5500.frmMain = MainWindow.StartMain(root)

@@ -32,9 +32,9 @@ Module mdlMain
         End If
 
         If Len(sTemp) > 0 Then
-            ' The setting value is "code,logo"; this returns the text before the first comma. A
-            ' missing or empty key gives "".
-            CheckTwoLetter = Left(sTemp, (InStr(sTemp, ",") - 1))
+            ' The setting value is "code,logo"; this returns the text before the first comma, or
+            ' the whole value when it has none. A missing or empty key gives "".
+            CheckTwoLetter = Split(sTemp, ",")(0)
         Else
             CheckTwoLetter = ""
         End If
@@ -56,7 +56,7 @@ Module mdlMain
         If Len(sTemp) > 0 Then
             ' Same "code,logo" layout as the AIRLINE section, but keyed by the AIRLINECODE
             ' section.
-            CheckThreeCode = Left(sTemp, (InStr(sTemp, ",") - 1))
+            CheckThreeCode = Split(sTemp, ",")(0)
         Else
             CheckThreeCode = ""
         End If
@@ -106,15 +106,15 @@ Module mdlMain
     Public Function CheckSeven(ByVal sSeven As String) As Boolean
         CheckSeven = False
 
-        ' IsNumeric alone decides whether the digit check runs; anything it rejects returns False.
-        If Not IsNumeric(sSeven) Then
+        ' The digit check runs only on a number of eight or more characters; anything else returns
+        ' False.
+        If Not IsNumeric(sSeven) OrElse sSeven.Length < 8 Then
 
             CheckSeven = False
 
         Else
 
-            ' Passes only when the first seven digits mod 7 equal the eighth character, so sSeven
-            ' needs at least eight characters. Example: 1234567 mod 7 = 5, so "12345675" passes
+            ' Passes only when the first seven digits mod 7 equal the eighth character. Example: 1234567 mod 7 = 5, so "12345675" passes
             ' and "12345670" fails.
             If CStr(CLng(sSeven.Substring(0, 7)) Mod 7) = sSeven.Substring(7, 1) Then
                 CheckSeven = True
@@ -192,14 +192,14 @@ Module mdlMain
                 ' In an 8-character number the first character is skipped and digits 2 to 7 carry
                 ' the check against the eighth.
                 QUARARIATmp = .Substring(1, 6)
-                If CStr(CLng(QUARARIATmp) Mod 7) <> .Substring(7, 1) Then
+                If Not IsNumeric(QUARARIATmp) OrElse CStr(CLng(QUARARIATmp) Mod 7) <> .Substring(7, 1) Then
                     Return ret
                 End If
             Else
                 ' In a 7-character number the first six digits are checked against the seventh.
                 ' Example: 123456 mod 7 = 4, so "1234564" passes.
                 QUARARIATmp = .Substring(0, 6)
-                If CStr(CLng(QUARARIATmp) Mod 7) <> .Substring(6, 1) Then
+                If Not IsNumeric(QUARARIATmp) OrElse CStr(CLng(QUARARIATmp) Mod 7) <> .Substring(6, 1) Then
                     Return ret
                 End If
             End If
