@@ -76,10 +76,16 @@ Public Module MainWindow
             p.WaitForExit()
             Assert.Equal(0, p.ExitCode)
         End Using
-        Dim settings As ApplicationSettingsBase = CType(GetType(CLP5500.frmMain).Assembly.GetType("CLP5500.My.MySettings") _
-            .GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ApplicationSettingsBase)
-        settings.Reset()
+        Settings().Reset()
         Return lb
+    End Function
+
+    ''' <summary>
+    ''' The program's settings (My.Settings), as the next start reads them.
+    ''' </summary>
+    Public Function Settings() As ApplicationSettingsBase
+        Return CType(GetType(CLP5500.frmMain).Assembly.GetType("CLP5500.My.MySettings") _
+            .GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ApplicationSettingsBase)
     End Function
 
     ''' <summary>

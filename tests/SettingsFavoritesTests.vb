@@ -69,6 +69,46 @@ Public Class SettingsFavoritesTests
     End Sub
 
     <Fact>
+    Public Sub FavouritesFiles_KeepWhatIsSaved_WhenAWriteOrANewPathFails_AndWhenRead()
+        Dim root As String = Directory.CreateDirectory(NewRoot()).FullName
+        Dim file As String = Path.Combine(root, "Favorites.xml")
+        Dim list As New CLP5500.clsXmlArrayList
+        list.SetClassType({GetType(CLP5500.favorite)})
+        list.SetXmlPath(file)
+        list.Add(New CLP5500.favorite With {.request = "ABC", .form = "ABC", .label = "MASTER", .defaultValue = "0"})
+        Dim saved As String = IO.File.ReadAllText(file)
+        ' An element of a type the list was not given cannot be written: the file keeps the list.
+        list.Add(New Unlisted With {.request = "XYZ", .form = "XYZ", .label = "MASTER"})
+        Assert.Equal(saved, IO.File.ReadAllText(file))
+        ' A path that cannot be opened leaves the list without a file, so the earlier one stays.
+        Assert.False(list.SetXmlPath(Path.Combine(root, "missing", "Favorites.xml")))
+        list.Add(New CLP5500.favorite With {.request = "XYZ", .form = "XYZ", .label = "MASTER", .defaultValue = "0"})
+        Assert.Equal(saved, IO.File.ReadAllText(file))
+
+        ' GetFavorites reads the saved Favorites2.xml of the program's folder.
+        Dim folder As FieldInfo = GetType(CLP5500.frmMain).Assembly.GetType("CLP5500.mdlMain").GetField("gstrLocalAppPath")
+        Dim before As Object = folder.GetValue(Nothing)
+        Dim entry As New CLP5500.favorite With {.request = "ABC", .form = "ABC", .label = "コンビ標準", .defaultValue = "1"}
+        Using stream As FileStream = IO.File.Create(Path.Combine(root, "Favorites2.xml"))
+            Call New Xml.Serialization.XmlSerializer(GetType(CLP5500.favorite())).Serialize(stream, {entry})
+        End Using
+        Dim favourites As New CLP5500.favorites
+        Try
+            folder.SetValue(Nothing, root)
+            favourites.GetFavorites()
+        Finally
+            folder.SetValue(Nothing, before)
+        End Try
+        Assert.Equal({"コンビ標準"}, favourites.arrFavorites.Cast(Of CLP5500.favorite).Select(Function(f) f.label))
+        Assert.Contains("コンビ標準", IO.File.ReadAllText(Path.Combine(root, "Favorites2.xml")))
+        Directory.Delete(root, True)
+    End Sub
+
+    Public Class Unlisted
+        Public request, form, label As String
+    End Class
+
+    <Fact>
     Public Sub Options_AppliedToTheOpenTabsAndTheFormChoice()
         Dim root As String = NewRoot()
         For Each name As String In {"FixedForwader", "UpperItems", "DefaultPrintValue", "EnabledUnknownCarrier"}
@@ -234,14 +274,6 @@ Public Class SettingsFavoritesTests
 
     Private Shared Function NewRoot() As String
         Return Path.Combine(Path.GetTempPath(), "SettingsFavorites" & Guid.NewGuid().ToString("N"))
-    End Function
-
-    ''' <summary>
-    ''' The program's settings (My.Settings), as the next start reads them.
-    ''' </summary>
-    Private Shared Function Settings() As ApplicationSettingsBase
-        Return CType(GetType(CLP5500.frmMain).Assembly.GetType("CLP5500.My.MySettings") _
-            .GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ApplicationSettingsBase)
     End Function
 
     ''' <summary>

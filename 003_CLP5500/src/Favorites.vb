@@ -20,18 +20,22 @@ Public Class favorites
             favorites(i).defaultValue = ""
         Next
 
-        ' Create an Xml serializer which serializes the favorites array to the Favorites2.xml file.
-        Dim xmlSerializerSerialize As New XmlSerializer(GetType(favorite()))
-        ' FileMode.Create replaces any existing file with this name.
-        Dim sOutputStream As New FileStream(strXMLFilePath, FileMode.Create)
-        xmlSerializerSerialize.Serialize(sOutputStream, favorites)
-        sOutputStream.Close()
+        ' Create an Xml serializer which serializes the favorites array to the Favorites2.xml file,
+        ' only when there is no such file yet, so that saved entries are kept.
+        If Not File.Exists(strXMLFilePath) Then
+            Dim xmlSerializerSerialize As New XmlSerializer(GetType(favorite()))
+            ' FileMode.Create replaces any existing file with this name.
+            Dim sOutputStream As New FileStream(strXMLFilePath, FileMode.Create)
+            xmlSerializerSerialize.Serialize(sOutputStream, favorites)
+            sOutputStream.Close()
+        End If
         ' Create an Xml serializer which deserializes the Favorites2.xml file into a favorites array.
         Dim xmlSerializerDeserialize As New XmlSerializer(GetType(favorite()))
         Dim sInputStream As New FileStream(strXMLFilePath, FileMode.Open)
         ' The cast matches the favorite() type given to the serializer.
         Dim tempFavorites() As favorite = CType(xmlSerializerDeserialize.Deserialize(sInputStream), favorite())
         For Each oFavorite As favorite In tempFavorites
+            arrFavorites.Add(oFavorite)
         Next
 
         ' Clean up

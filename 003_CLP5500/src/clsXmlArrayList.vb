@@ -19,6 +19,11 @@ Public Class clsXmlArrayList
     ''' below.
     ''' </summary>
     Private m_typClass() As Type
+    ''' <summary>
+    ''' Made once for m_typClass (SetClassType) and kept, because each new XmlSerializer with extra
+    ''' types builds a new assembly that is never unloaded.
+    ''' </summary>
+    Private m_serializer As XmlSerializer
 
     Public Class favorite
         Public request As String
@@ -157,21 +162,25 @@ Public Class clsXmlArrayList
 
     Public Sub ExpoetXMLFile()
         Dim streamFile As FileStream
-        Dim serializer As XmlSerializer = New XmlSerializer(GetType(ArrayList), m_typClass)
+        If m_serializer Is Nothing Then m_serializer = New XmlSerializer(GetType(ArrayList), m_typClass)
+        Dim serializer As XmlSerializer = m_serializer
 
         If m_strXmlPath = "" Then Exit Sub
 
         Dim streamWriter As StreamWriter
         Try
-            ' FileMode.Create replaces any existing file, so the file holds the current list
-            ' rather than appended entries.
-            streamFile = New FileStream(m_strXmlPath, FileMode.Create)
-            streamWriter = New StreamWriter(streamFile)
+            ' The list is written to memory first and the file is emptied only once that has
+            ' succeeded, so the file holds the current list, and a failed write leaves it as it was.
+            streamFile = New FileStream(m_strXmlPath, FileMode.OpenOrCreate)
+            streamWriter = New StreamWriter(New MemoryStream)
         Catch ex As Exception
             Return
         End Try
         Try
             serializer.Serialize(streamWriter, m_ArrayList)
+            streamWriter.Flush()
+            streamFile.SetLength(0)
+            CType(streamWriter.BaseStream, MemoryStream).WriteTo(streamFile)
         Catch ex As Exception
         Finally
             streamFile.Close()
@@ -190,7 +199,8 @@ Public Class clsXmlArrayList
     Public Sub ImportXMLFile(ByVal strXmlPath As String)
         Dim streamFile As FileStream
         Dim reader As StreamReader
-        Dim serializer As XmlSerializer = New XmlSerializer(GetType(ArrayList), m_typClass)
+        If m_serializer Is Nothing Then m_serializer = New XmlSerializer(GetType(ArrayList), m_typClass)
+        Dim serializer As XmlSerializer = m_serializer
 
         'Clear
         m_ArrayList.Clear()
@@ -240,6 +250,7 @@ Public Class clsXmlArrayList
 
     Public Function SetClassType(ByVal typType() As Type) As Boolean
         m_typClass = typType
+        m_serializer = Nothing
     End Function
 
     Public Function SetXmlPath(ByVal strXmlPath As String) As Boolean
@@ -252,7 +263,7 @@ Public Class clsXmlArrayList
             m_strXmlPath = strXmlPath
             Return True
         Catch ex As Exception
-            strXmlPath = ""
+            m_strXmlPath = ""
             m_ArrayList.Clear()
             Return False
         End Try

@@ -18,7 +18,7 @@ Public Class frmFavorites
     End Sub
 
     Private Sub lvwFavorites_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwFavorites.SelectedIndexChanged
-        cmdDelete.Enabled = (lvwFavorites.SelectedItems IsNot Nothing)
+        cmdDelete.Enabled = (lvwFavorites.SelectedItems.Count > 0)
     End Sub
 
     Private Sub frmFavorites_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -1597,6 +1597,8 @@ Public Class frmMain
         Try
             xmldoc.Load(strXmlPath)
         Catch ex As Exception
+            ' A missing or unreadable file adds no favourites.
+            Exit Sub
         End Try
 
         intIndex = 0
