@@ -11,7 +11,8 @@ Imports System.Xml.Serialization
 Public Class ImportExportTests
     Implements IDisposable
 
-    Private ReadOnly mstrRoot As String = Path.Combine(Path.GetTempPath(), "ImportExport" & Guid.NewGuid().ToString("N"))
+    ' A folder name with a space, as in the usual program folders.
+    Private ReadOnly mstrRoot As String = Path.Combine(Path.GetTempPath(), "Import Export" & Guid.NewGuid().ToString("N"))
     Private Shared ReadOnly Sjis As Encoding = Encoding.GetEncoding(932)
     Private Const HEADER As String = "Airline,Airline Code,M/AWB No,M/仕向地,M/個数,House Name,H/AWB No,H/仕向地,色分け,H/個数,印刷枚数"
     Private Const MISSING As String = "選択したファイルには、次の列見出しが見つかりません。"
@@ -26,18 +27,25 @@ Public Class ImportExportTests
     Public Sub FileMenuImport_MapsTheHeaders_WarnsOfMissingOnes_AndAsksOnceAboutOtherHouseNames()
         Dim main As CLP5500.frmMain = MainWindow.StartMain(mstrRoot)
         Dim grid As DataGridView = OpenLabel(main, 0, "コンビ標準")
-        ' No 色分け column; the label's House Name is ABC.
-        Dim csv As String = WriteCsv("in.csv", "Airline,Airline Code,M/AWB No,M/仕向地,M/個数,House Name,H/AWB No,H/仕向地,H/個数,H/Piece No.,印刷枚数",
+        ' No 色分け column, the print count under another name; the label's House Name is ABC; a field
+        ' past the headers is left out.
+        Dim csv As String = WriteCsv("in.csv", "Airline,Airline Code,M/AWB No,M/仕向地,M/個数,House Name,H/AWB No,H/仕向地,H/個数,H/Piece No.,枚数",
                                      "JL,131,12345675,東京,2,ABC,11111111,NRT,2,1-2,2",
                                      "NH,205,12345675,大阪,3,ZZZ,22222222,KIX,3,1-3,3",
-                                     "CX,160,12345675,HKG,1,YYY,33333333,HKG,1,1,1")
+                                     "CX,160,12345675,HKG,1,YYY,33333333,HKG,1,1,1,extra")
         Dim asked As New List(Of String)
         Dim shown As List(Of String) = Nothing
         Dim texts As List(Of String) = Answering(
             Sub() shown = Handling(Sub() MainWindow.MenuItem(main, "mnuFileImport").PerformClick(),
                 Sub(dialog)
                     If ChooseFile(dialog, csv) Then Return
-                    If dialog.Name = "frmImportFreightData" Then OkWithHeader(dialog, True)
+                    If dialog.Name = "frmImportFreightData" Then
+                        ' M/仕向地 is no longer imported, and 印刷枚数 takes the file's 枚数.
+                        Dim headers As DataGridView = CType(dialog.Controls.Find("dgvMain", True)(0), DataGridView)
+                        headers.Rows(3).Cells(2).Value = ""
+                        headers.Rows(13).Cells(2).Value = "枚数"
+                        OkWithHeader(dialog, True)
+                    End If
                     If dialog.Name = "frmCheckHouseName" Then
                         asked.Add(dialog.Controls.Find("lblMessageText", True)(0).Text)
                         ' "他の同様のデータも、同じように処理する": no further questions.
@@ -46,15 +54,18 @@ Public Class ImportExportTests
                     End If
                 End Sub))
 
-        Assert.Equal({MISSING & vbCrLf & vbCrLf & " ・色分け", DONE}, texts)
+        Assert.Equal({MISSING & vbCrLf & vbCrLf & " ・色分け" & vbCrLf & " ・印刷枚数", DONE}, texts)
         Assert.Contains("frmProgress", shown)
         Assert.Single(asked)
         Assert.Equal("コンビ標準 の House Name の初期値は 'ABC' ですが、" & vbCrLf & "インポートデータの 3行目の  House Name は 'ZZZ' です。" &
                      vbCrLf & vbCrLf & "インポートしてよろしいですか?", asked(0))
         ' Each row has one cell per column (the colour combo took its own cell's place).
         Assert.All(grid.Rows.Cast(Of DataGridViewRow), Sub(row) Assert.Equal(grid.ColumnCount, row.Cells.Count))
-        Assert.Equal({"JL|131|12345675|東京|2|ABC|11111111|NRT||2|2", "NH|205|12345675|大阪|3|ZZZ|22222222|KIX||3|3",
-                      "CX|160|12345675|HKG|1|YYY|33333333|HKG||1|1"}, Values(grid))
+        Assert.Equal({"JL|131|12345675||2|ABC|11111111|NRT||2|2", "NH|205|12345675||3|ZZZ|22222222|KIX||3|3",
+                      "CX|160|12345675||1|YYY|33333333|HKG||1|1"}, Values(grid))
+        Assert.Equal({"", "枚数"}, {"FileHeader3", "FileHeader13"}.Select(Function(name) CStr(Settings()(name))))
+        ' The next import warns of the missing 色分け only, not of the header left out on purpose.
+        Assert.Equal(MISSING & vbCrLf & vbCrLf & " ・色分け", ImportByMenu(main, csv, True)(0))
         MainWindow.CloseMain(main)
     End Sub
 
@@ -92,16 +103,17 @@ Public Class ImportExportTests
         Assert.Equal(2, texts.Count)
         Assert.StartsWith(MISSING, texts(0))
         Assert.Equal(NO_DATA, texts(1))
-        ' An unclosed quote: the dialog and the import each report the read failure, and the program goes on.
+        ' An unclosed quote: the dialog reports the read failure and stops the import, and the program goes on.
         texts = ImportByMenu(main, WriteCsv("broken.csv", "Airline,""Air"), True)
-        Assert.Equal("ファイルの読み込みに失敗しました。" & vbCrLf & "処理を中止します。", texts(0))
-        Assert.Equal(texts(0), texts.Last())
+        Assert.Equal({"ファイルの読み込みに失敗しました。" & vbCrLf & "処理を中止します。"}, texts)
         Assert.Empty(Values(grid))
 
-        ' Without a header the first line is data, and the fields fill the visible columns in order.
-        texts = ImportByMenu(main, WriteCsv("plain.csv", "JL,131,12345675,東京,2,ABC,11111111,NRT,RED,2,2"), False)
-        Assert.Equal(DONE, texts.Last())
-        Assert.Equal({"JL|131|12345675|東京|2|ABC|11111111|NRT|RED|2|2"}, Values(grid))
+        ' Without a header the first line is data, and the fields fill the visible columns in order;
+        ' with the header box already off, no header is missing.
+        Dim plain As String = WriteCsv("plain.csv", "JL,131,12345675,東京,2,ABC,11111111,NRT,RED,2,2")
+        Assert.Equal(DONE, ImportByMenu(main, plain, False).Last())
+        Assert.Equal({DONE}, ImportByMenu(main, plain, False))
+        Assert.Equal(Enumerable.Repeat("JL|131|12345675|東京|2|ABC|11111111|NRT|RED|2|2", 2), Values(grid))
         MainWindow.CloseMain(main)
     End Sub
 

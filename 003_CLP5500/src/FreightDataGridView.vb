@@ -1052,9 +1052,10 @@ Public Class FreightDataGridView
         Dim ret As UInt32
 
         ' Passing only the section leaves the key name Nothing, so GetPrivateProfileString returns
-        ' the key names of that section rather than one value.
+        ' the key names of that section rather than one value. The wide function takes the buffer
+        ' size in characters, two bytes each.
         ret = GetPrivateProfileStringByByteArray( _
-            lpszSection, lpszEntry, lpszDefault, bytes, Convert.ToUInt32(bytes.Length), gobjClApp.DriverFile)
+            lpszSection, lpszEntry, lpszDefault, bytes, Convert.ToUInt32(bytes.Length \ 2), gobjClApp.DriverFile)
 
         ' 取得できた場合
         If ret > 0 Then
@@ -1073,12 +1074,12 @@ Public Class FreightDataGridView
             ' a comma only when the piece two ahead starts another name, and a third empty piece
             ' in a row ends the list. Example: key names AB and CD give A, B, "", "", C, D, "",
             ' "", "" and the result "AB,CD".
-            For intLineIndex = 0 To strLines.Length
+            For intLineIndex = 0 To strLines.Length - 1
                 If strLines(intLineIndex) = "" Then
                     lngContinuation += 1
                     If lngContinuation > 2 Then Exit For
                     If lngContinuation = 1 Then
-                        If strLines(intLineIndex + 2) <> "" Then strGet &= ","
+                        If intLineIndex + 2 < strLines.Length AndAlso strLines(intLineIndex + 2) <> "" Then strGet &= ","
                     End If
                 Else
                     strGet &= strLines(intLineIndex)
@@ -1458,7 +1459,8 @@ Public Class FreightDataGridView
                 RowIndex += 1
             End If
 
-            For CellIndex As Integer = 0 To UBound(Fd.Item(RowIndex))
+            ' A field past the first record's last has no header, so it takes no part in this check.
+            For CellIndex As Integer = 0 To Math.Min(UBound(Fd.Item(RowIndex)), UBound(Fd.Item(0)))
 
 
                 'House部があった場合は、ユーザ設定のHouseNameのチェック
@@ -1520,6 +1522,8 @@ Public Class FreightDataGridView
 
             For CellIndex As Integer = 0 To UBound(Fd.Item(RowIndex))
                 If EnabledHeader = True Then
+                    ' A field past the header's last has no header, so it is not imported.
+                    If CellIndex > UBound(Fd.Item(0)) Then Exit For
                     With dgeDataGridViewEx.Rows(dgeDataGridViewEx.Rows.Count - 2)
                         .Cells(MSTR_PRINTTARGET).Value = My.Resources.NoImage
 
@@ -1788,6 +1792,7 @@ Public Class FreightDataGridView
         Next
 
         sw.Close()
+        Return True
     End Function
 
 #End Region

@@ -53,6 +53,7 @@ Public Class frmConsole
 
         '//  出力するコマンドを描画する
         e.Graphics.DrawString(mstrCommand, objFont, Brushes.Black, 0.0!, 0.0!)
+        objFont.Dispose()
 
         ' Only one page is ever printed, and DrawString has no bounding box, so text past the page
         ' edge is cut off, not carried to a new page.

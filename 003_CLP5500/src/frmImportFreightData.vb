@@ -31,8 +31,8 @@ Public Class frmImportFreightData
 
         If Me.chkHeader.Checked = True Then ' 見出しの定義チェック
 
-            ' Rows 0 to 12 map to settings FileHeader0 to FileHeader12.
-            For i As Integer = 0 To 12
+            ' Rows 0 to 13 map to settings FileHeader0 to FileHeader13.
+            For i As Integer = 0 To 13
                 ' Column 2 is the combo column inserted by SetImportItems; the designer defines
                 ' only columns 0 and 1.
                 Dim objCell As DataGridViewCell = Me.dgvMain.Rows(i).Cells(2)
@@ -46,9 +46,9 @@ Public Class frmImportFreightData
 
                     Else
 
-                        ' Only a Nothing value clears the saved header. A blank "" choice falls
-                        ' through and keeps whatever header was saved before.
-                        If (objCell.Value Is Nothing) And (My.Settings.Item("FileHeader" & i.ToString).ToString.Length >= 1) Then '値が存在しない場合、オブジェクトがnullもしくは空（削除された場合は空になる）
+                        ' A blank choice clears the saved header when the file has that header (the
+                        ' user removed the mapping); a saved header the file lacks is shown blank and kept.
+                        If (objCell.Value Is Nothing OrElse Array.IndexOf(Me.mstrHeaders, My.Settings.Item("FileHeader" & i.ToString)) > -1) And (My.Settings.Item("FileHeader" & i.ToString).ToString.Length >= 1) Then '値が存在しない場合、オブジェクトがnullもしくは空（削除された場合は空になる）
 
                             My.Settings.Item("FileHeader" & i.ToString) = "" ' 値を空白で初期化
 
@@ -80,12 +80,14 @@ Public Class frmImportFreightData
         ' checks.
         Call Me.SetImportItems()
 
-        Dim arrErrItems() As String
+        Dim arrErrItems() As String = Nothing
         ' This rereads the file's first line and returns the names of visible rows whose chosen
-        ' header is not in it, or Nothing when all of them match.
-        arrErrItems = Me.CheckHeaderTitle(Me.FileName)
+        ' header is not in it, or Nothing when all of them match. A file that could not be read
+        ' has already closed the dialog.
+        If Me.DialogResult = Windows.Forms.DialogResult.None Then arrErrItems = Me.CheckHeaderTitle(Me.FileName)
 
-        If arrErrItems IsNot Nothing Then
+        ' Missing headers matter only when the first line is used as the headers.
+        If arrErrItems IsNot Nothing AndAlso Me.chkHeader.Checked Then
             Call Me.ShowErrorNotFoundItems(arrErrItems)
         End If
 
@@ -511,8 +513,9 @@ Public Class frmImportFreightData
 
     ''' <summary>
     ''' Reads only the first line of the CSV as column headers into mstrHeaders, then lists the
-    ''' visible rows whose selected header is absent. A blank selection counts as missing unless the
-    ''' file has an empty header field.
+    ''' visible rows with a saved header whose selected header is absent. A blank selection counts as
+    ''' missing unless the file has an empty header field. A file that cannot be read closes the
+    ''' dialog as cancelled and gives Nothing.
     ''' </summary>
     Public Function CheckHeaderTitle(Optional ByVal FileName As String = "") As String()
 
@@ -540,8 +543,10 @@ Public Class frmImportFreightData
                 Me.mstrHeaders = .ReadFields            'ヘッダー値が格納された配列を取得
             Catch ex As Exception
                 MsgBox("ファイルの読み込みに失敗しました。" & vbCrLf & "処理を中止します。", MsgBoxStyle.Exclamation, Application.ProductName)
-                ' Headers are cleared on a read failure so no list from an earlier file remains.
+                ' Headers are cleared on a read failure so no list from an earlier file remains, and
+                ' the dialog closes as cancelled.
                 Me.mstrHeaders = Nothing
+                Me.DialogResult = Windows.Forms.DialogResult.Cancel
             End Try
             ' Closing right after the first line releases the file while the dialog stays open.
             .Close()
@@ -549,6 +554,7 @@ Public Class frmImportFreightData
         End With
         ' 空のファイルや読めなかったファイルは見出しなしとして扱う（Nothing のままでは LBound/UBound が例外になる）
         If Me.mstrHeaders Is Nothing Then Me.mstrHeaders = New String() {}
+        If Me.DialogResult = Windows.Forms.DialogResult.Cancel Then Return Nothing
 
         Dim arrErrItems() As String = Nothing
 
@@ -558,7 +564,8 @@ Public Class frmImportFreightData
 
             With Me.dgvMain.Rows(i)
 
-                If .Visible = True Then
+                ' A row with no saved header is left unmapped on purpose.
+                If .Visible = True AndAlso My.Settings.Item("FileHeader" & i.ToString).ToString.Length > 0 Then
 
                     For j = 0 To UBound(Me.mstrHeaders)
                         If .Cells(2).Value = Me.mstrHeaders(j) Then

@@ -33,14 +33,15 @@ Public Class frmInputSetting
 
     Private Sub cmdShell_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdShell.Click
         ' Each printer type pair launches its own program from gobjClApp.LBFolder; any other value
-        ' does nothing. Shell returns without waiting for the program.
+        ' does nothing. Shell returns without waiting for the program. The path is quoted, so a
+        ' folder name with spaces is not split.
         Select Case My.Settings.UsePrinterType
             Case 1, 2           'D5500
-                Shell(gobjClApp.LBFolder & "\D5500llb.exe", AppWinStyle.NormalFocus)
+                Shell("""" & gobjClApp.LBFolder & "\D5500llb.exe""", AppWinStyle.NormalFocus)
             Case 3, 4           'LX760
-                Shell(gobjClApp.LBFolder & "\LX760LB.exe", AppWinStyle.NormalFocus)
+                Shell("""" & gobjClApp.LBFolder & "\LX760LB.exe""", AppWinStyle.NormalFocus)
             Case 5, 6           'P640
-                Shell(gobjClApp.LBFolder & "\P640llbk.exe", AppWinStyle.NormalFocus)
+                Shell("""" & gobjClApp.LBFolder & "\P640llbk.exe""", AppWinStyle.NormalFocus)
         End Select
     End Sub
 End Class

@@ -9,9 +9,9 @@
  * A NULL section (no caller passes one) gives the default or an empty list.
  * Sections and keys are found whatever their case. The file is read as code page 932, as
  * Japanese Windows reads it (UTF-8 or UTF-16LE with a byte-order mark also), and "\" in its
- * path is taken as "/". nSize is the buffer's length as the caller passes it, the Byte array's
- * length, so no more than nSize bytes are written. Returns the characters written, not counting
- * the last null (nSize/2 - 1, or nSize/2 - 2 for a list, when the buffer is too small).
+ * path is taken as "/". nSize is the buffer's size in characters, as the wide function takes it,
+ * so no more than nSize characters are written. Returns the characters written, not counting
+ * the last null (nSize - 1, or nSize - 2 for a list, when the buffer is too small).
  * Built by build.sh into libkernel32.so; CLP5500.exe.config maps kernel32.dll to it.
  */
 #include <iconv.h>
@@ -123,7 +123,7 @@ unsigned int GetPrivateProfileString(const char *lpAppName, const char *lpKeyNam
                                      const char *lpDefault, unsigned char *lpReturnedString,
                                      unsigned int nSize, const char *lpFileName)
 {
-    unsigned int cap = nSize / sizeof(wchar16), used = 0, n, full;
+    unsigned int cap = nSize, used = 0, n, full;
     char *text, *line, *next, *eq, *key, *value = NULL, *def;
     int in_section = 0;
 

@@ -15,8 +15,9 @@ Namespace My
             End If
 
             If System.IO.File.Exists(gstrAppPath & "\TempFileEraser.exe") Then
-                ' The eraser runs hidden, and the app does not wait for it to finish.
-                Shell(gstrAppPath & "\TempFileEraser.exe", AppWinStyle.Hide, False, -1)
+                ' The eraser runs hidden, and the app does not wait for it to finish. The path is
+                ' quoted, so a folder name with spaces is not split.
+                Shell("""" & gstrAppPath & "\TempFileEraser.exe""", AppWinStyle.Hide, False, -1)
             End If
         End Sub
 
