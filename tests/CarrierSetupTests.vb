@@ -74,6 +74,12 @@ Public Class CarrierSetupTests
         Assert.True(setup.SetIniStringArrays("[AIRLINECODE]", "988=OZ", 6, "988=OZ,OZ988", ini))
         Assert.Equal({"[AIRLINE]", "JL=131,JL131", "", "[AIRLINECODE]", "131=JL,JL999", "205=NH,NH205", "988=OZ,OZ988", "",
                       "[Distination]", "RED=001,0"}, File.ReadAllLines(ini))
+
+        ' A section with no entries yet, before another header and at the end of the file.
+        File.WriteAllLines(ini, {"[AIRLINECODE]", "[Distination]"})
+        Assert.True(setup.SetIniStringArrays("[AIRLINECODE]", "988=OZ", 6, "988=OZ,OZ988", ini))
+        Assert.Empty(Answering(Sub() setup.SetIniStringArrays("[Distination]", "RED=00", 6, "RED=001,0", ini)))
+        Assert.Equal({"[AIRLINECODE]", "988=OZ,OZ988", "[Distination]", "RED=001,0"}, File.ReadAllLines(ini))
     End Sub
 
     Private Function WriteIni() As String

@@ -172,8 +172,9 @@ namespace CarrierSetupLibrary
 					if (!bRetSession) {
 						point = Strings.InStr(iniData[lLoop], sSection, CompareMethod.Binary);
 						if (point > 0) {
-							lLoop += 1;
+							lastRecords = lLoop + 1;
 							bRetSession = true;
+							continue;
 						}
 					}
 
@@ -185,7 +186,6 @@ namespace CarrierSetupLibrary
 							//セッション終了判定 --->次のセッションになる
 							//:最終レコードを残しておく
 							if (Operators.CompareString("[", iniData[lLoop].Substring(0, 1), false) == 0) {
-								lastRecords = lLoop;
 								break;
 							}
 							if (iniData[lLoop].Trim().Length >= iKeyLen) {
@@ -199,7 +199,7 @@ namespace CarrierSetupLibrary
 									break;
 								}
 							}
-							lastRecords = lLoop;
+							lastRecords = lLoop + 1;
 						}
 					}
 				}
@@ -212,10 +212,9 @@ namespace CarrierSetupLibrary
 						int readOffset = 0;
                         string[] iniDataAdd = new string[iniData.Length + 1];
                         for (int i = 0; i <= iniDataAdd.Length - 1; i++) {
-							// New lines go just before index lastRecords. For example, with the
-							// next header at 13 and entries at 11 and 12, the new line becomes
-							// index 12.
-							if (lastRecords == i + 1) {
+							// The new line goes at index lastRecords: just after the section's
+							// last entry, or just after its header when it has none.
+							if (lastRecords == i) {
 								iniDataAdd[i] = sSetData;
 							}
 							else {
