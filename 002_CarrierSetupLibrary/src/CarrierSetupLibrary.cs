@@ -226,7 +226,7 @@ namespace CarrierSetupLibrary
                         System.IO.File.WriteAllLines(pIniPath, iniDataAdd);
 					}
                 }
-				bRetVal = true;
+				bRetVal = bRetSession;
 			}
 			catch (Exception ee) {
 				Interaction.MsgBox("エラー発生", MsgBoxStyle.Critical);
