@@ -141,6 +141,8 @@ Public Class frmCarrierSetup
                 ' fetches external entities or resources.
                 objXmlSettings.DtdProcessing = DtdProcessing.Prohibit
                 objXmlSettings.XmlResolver = Nothing
+                ' The reader closes the file stream, also when the file cannot be read.
+                objXmlSettings.CloseInput = True
                 Using objXmlReader As XmlReader = XmlReader.Create(objFilestream, objXmlSettings)
                     mobjCarrier = CType(objXmlSerializer.Deserialize(objXmlReader), CALPSLibrary.Carrier)
                 End Using
