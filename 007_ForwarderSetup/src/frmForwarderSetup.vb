@@ -126,6 +126,7 @@ Public Class frmForwarderSetup
             ' A file that fails to deserialize leaves Forwarder as Nothing and shows no message
             ' here. The file name is updated only when deserialization succeeds.
             mobjForwarder = Nothing
+            If Not fsInput Is Nothing Then fsInput.Close()
         End Try
 
         ' In mode 0 the chosen folder is pushed into ClApp. In mode 1 it was read from ClApp at
