@@ -23,6 +23,16 @@ Public Class ForwarderSetupTests
         Assert.Equal("ｵｰｼｬﾝ ﾄﾗﾝｽﾎﾟｰﾄ", app.GetForwarders()("OCN").Name)
         Assert.Equal({"コンビ標準", "マスタ標準", "ハウス標準"}, app.GetLabelItems("OCN").Cast(Of LabelItem).Select(Function(i) i.LabelName))
         Assert.True(File.Exists(Path.Combine(lb, "Form", "OCNH1.frm")))
+
+        ' SKY's seven barcodes need the database updated by 004 first: the failure is told and the
+        ' form closes.
+        frm = New ForwarderSetup.frmForwarderSetup
+        frm.Show()
+        frm.Controls("txtFile").Text = Path.Combine(ProjectFolder(), "stubs", "samples", "forwarder", "SKY", "SKY.cf5")
+        frm.Controls("txtFolder").Text = lb
+        Assert.Equal({"SKY : スカイ エクスプレス の追加に失敗しました。"},
+                     Answering(Sub() CType(frm.Controls("cmdOK"), Button).PerformClick()))
+        Assert.True(frm.IsDisposed)
         Directory.Delete(root, True)
     End Sub
 

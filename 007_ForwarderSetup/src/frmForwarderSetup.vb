@@ -153,7 +153,7 @@ Public Class frmForwarderSetup
                     End If
                     Me.Close()
                 Case 2
-                    mblnOK = False
+                    mblnOK = True
                     If mintStartMode = 0 Then
                         MsgBox(.Forwarder.Code + " : " + clApp.KanaNarrowToKanaWide(.Forwarder.Name) + " の追加に失敗しました。", MsgBoxStyle.Information, Application.ProductName)
                     End If
