@@ -35,6 +35,13 @@ Public Class CarrierSetupTests
         Assert.True(frm.Visible)
         Assert.Equal(lines, File.ReadAllLines(ini))
         frm.Close()
+
+        ' With no Files folder beside the file the logo copy fails: that is told and the form closes.
+        Dim alone As String = Path.Combine(mstrRoot, "OZ988.cc5")
+        File.Copy(cc5, alone)
+        frm = ShowSetup(alone, lb)
+        Assert.Equal("OZ-988 : アシアナ航空 の追加に失敗しました。", Answering(Sub() ClickOK(frm)).Last())
+        Assert.True(frm.IsDisposed)
     End Sub
 
     <Fact>

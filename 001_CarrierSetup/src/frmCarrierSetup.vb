@@ -185,7 +185,7 @@ Public Class frmCarrierSetup
                         Me.Close()
 
                     Case 2
-                        mblnOK = False
+                        mblnOK = True
                         If mintStartMode = 0 Then
                             MsgBox(.Carrier.TwoLetter & "-" & .Carrier.ThreeCode & " : " & _
                                     objClApp.KanaNarrowToKanaWide(.Carrier.Name) & " の追加に失敗しました。", _
