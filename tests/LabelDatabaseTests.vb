@@ -47,6 +47,7 @@ Public Class LabelDatabaseTests
         Dim setup As New ForwarderSetupLibrary.ForwarderSetupLibrary With {.Forwarder = NewForwarder("NEW", "ﾆｭｰ", 6)}
 
         Assert.Equal(1, setup.SetForwarderName(app, file))
+        Assert.Equal("", OpenedAs(Path.Combine(mstrLB, "LabelP.mdb")))
         Assert.Equal({"ABC:ｴｰﾋﾞｰｼｰ ｶｰｺﾞ", "NEW:ﾆｭｰ", "XYZ:XYZ LOGISTICS"}, Forwarders(app.GetForwarders()))
         Assert.Equal({"NEW COMBI 1/1/1", "NEW MASTER 2/1/1", "NEW HOUSE 3/4/1"}, Labels(app.GetLabelItems("NEW")))
         Assert.Equal("NEWC1.frm", IO.File.ReadAllText(Path.Combine(mstrLB, "Form", "NEWC1.frm")))
@@ -111,6 +112,15 @@ Public Class LabelDatabaseTests
             IO.File.WriteAllText(Path.Combine(dir, "Files", form), form)
         Next
         Return Path.Combine(dir, "NEW.cf5")
+    End Function
+
+    ' The handles (under /proc) this process holds on file; empty when it holds none.
+    Private Shared Function OpenedAs(file As String) As String
+        Dim info As New ProcessStartInfo("find", $"/proc/{Process.GetCurrentProcess().Id}/fd -lname ""{file}""") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p As Process = Process.Start(info)
+            Return p.StandardOutput.ReadToEnd().Trim()
+        End Using
     End Function
 
     Private Shared Function Forwarders(list As Forwarders) As String()

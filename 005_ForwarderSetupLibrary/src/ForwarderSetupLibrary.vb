@@ -54,60 +54,64 @@ Public Class ForwarderSetupLibrary
         ' The existence check below runs on this connection before the transaction starts.
         Cn.Open()
 
-        ' 既に同じフォワーダーが存在するときは上書きするか確認する
-        If Me.ExistForwarder(Cn, mobjForwarder.Code) Then
-            ' Cancel returns 3 before the transaction starts, so nothing is written.
-            If MsgBox("既に " & mobjForwarder.Code & " : " & ClApp.KanaNarrowToKanaWide(mobjForwarder.Name) & " は登録されています。" & ControlChars.CrLf & ControlChars.CrLf & _
-                      "上書きしてよろしいですか?", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Return CType(3, Integer)
-            ' Update2 = True makes UpdateMstForwarder issue an UPDATE of the name; False makes
-            ' it INSERT a new row. Update starts True on both paths so the step chain runs.
-            Update = True
-            Update2 = True
-        Else
-            ' A code not yet registered takes the INSERT path.
-            Update = True
-            Update2 = False
-        End If
+        Try
+            ' 既に同じフォワーダーが存在するときは上書きするか確認する
+            If Me.ExistForwarder(Cn, mobjForwarder.Code) Then
+                ' Cancel returns 3 before the transaction starts, so nothing is written.
+                If MsgBox("既に " & mobjForwarder.Code & " : " & ClApp.KanaNarrowToKanaWide(mobjForwarder.Name) & " は登録されています。" & ControlChars.CrLf & ControlChars.CrLf & _
+                          "上書きしてよろしいですか?", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Return CType(3, Integer)
+                ' Update2 = True makes UpdateMstForwarder issue an UPDATE of the name; False makes
+                ' it INSERT a new row. Update starts True on both paths so the step chain runs.
+                Update = True
+                Update2 = True
+            Else
+                ' A code not yet registered takes the INSERT path.
+                Update = True
+                Update2 = False
+            End If
 
-        ' トランザクション開始
-        Tran = Cn.BeginTransaction()
+            ' トランザクション開始
+            Tran = Cn.BeginTransaction()
 
-        ' MST_フォワーダテーブル更新処理
-        If Update Then Update = Me.UpdateMstForwarder(Cn, Tran, Update2)
+            ' MST_フォワーダテーブル更新処理
+            If Update Then Update = Me.UpdateMstForwarder(Cn, Tran, Update2)
 
-        ' MST_フォーム, MST_フォワーダ使用ラベルテーブル更新処理
-        If Update Then Update = Me.UpdateMstFormForwarderLabel(Cn, Tran)
+            ' MST_フォーム, MST_フォワーダ使用ラベルテーブル更新処理
+            If Update Then Update = Me.UpdateMstFormForwarderLabel(Cn, Tran)
 
-        ' MST_コンビラベルテーブル更新処理
-        If Update Then Update = Me.UpdateMstCombiLabel(Cn, Tran)
+            ' MST_コンビラベルテーブル更新処理
+            If Update Then Update = Me.UpdateMstCombiLabel(Cn, Tran)
 
-        ' MST_マスタラベルテーブル更新処理
-        If Update Then Update = Me.UpdateMstMasterLabel(Cn, Tran)
+            ' MST_マスタラベルテーブル更新処理
+            If Update Then Update = Me.UpdateMstMasterLabel(Cn, Tran)
 
-        ' MST_ハウスラベルテーブル更新処理
-        If Update Then Update = Me.UpdateMstHouseLabel(Cn, Tran)
+            ' MST_ハウスラベルテーブル更新処理
+            If Update Then Update = Me.UpdateMstHouseLabel(Cn, Tran)
 
-        ' MST_ケースラベルテーブル更新処理
-        If Update Then Update = Me.UpdateMstCasemarkLabel(Cn, Tran)
+            ' MST_ケースラベルテーブル更新処理
+            If Update Then Update = Me.UpdateMstCasemarkLabel(Cn, Tran)
 
-        ' MST_バーコードラベルテーブル更新処理
-        If Update Then Update = Me.UpdateMstBarcodeLabel(Cn, Tran)
+            ' MST_バーコードラベルテーブル更新処理
+            If Update Then Update = Me.UpdateMstBarcodeLabel(Cn, Tran)
 
-        ' フォームファイルコピー処理
-        If Update Then Update = Me.CopyFormFiles(objClApp.FormFolder, ForwarderFilePath)
+            ' フォームファイルコピー処理
+            If Update Then Update = Me.CopyFormFiles(objClApp.FormFolder, ForwarderFilePath)
 
-        ' Each step runs only while every earlier one succeeded, so the first failure skips
-        ' the rest. The form file copy runs before Commit, so a copy failure rolls back all
-        ' table changes. Files already moved or copied on disk are not touched by the
-        ' rollback.
-        If Update Then
-            Tran.Commit()
-            SetForwarderName = 1
-        Else
-            Tran.Rollback()
-            ' 2 covers any failed step, whether a table write or the file copy.
-            SetForwarderName = 2
-        End If
+            ' Each step runs only while every earlier one succeeded, so the first failure skips
+            ' the rest. The form file copy runs before Commit, so a copy failure rolls back all
+            ' table changes. Files already moved or copied on disk are not touched by the
+            ' rollback.
+            If Update Then
+                Tran.Commit()
+                SetForwarderName = 1
+            Else
+                Tran.Rollback()
+                ' 2 covers any failed step, whether a table write or the file copy.
+                SetForwarderName = 2
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
