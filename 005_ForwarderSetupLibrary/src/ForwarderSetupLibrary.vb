@@ -555,6 +555,7 @@ Public Class ForwarderSetupLibrary
 
             ' レコード存在有ならば true を返し、そうでなければ false を返す。
             If DR.HasRows Then SearchTable = True
+            DR.Close()
 
         Catch ex As Exception
         End Try
