@@ -654,7 +654,8 @@ Public Class ForwarderSetupLibrary
                     System.IO.File.Move(System.IO.Path.Combine(FormFolder, System.IO.Path.GetFileName(file)), _
                                         FormFolder & "\Backup\" & System.IO.Path.GetFileName(file))
                 Catch ex As Exception
-
+                    ' The current form could not be backed up, so it is not overwritten.
+                    Return False
                 End Try
                 ' Overwrite file to form folder
                 System.IO.File.Copy(file, System.IO.Path.Combine(FormFolder, System.IO.Path.GetFileName(file)), True)
