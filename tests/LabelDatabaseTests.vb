@@ -15,6 +15,10 @@ Public Class LabelDatabaseTests
 
     <Fact>
     Public Sub GetForwardersAndGetLabelItems_ListTheForwardersAndTheLabelsThatHaveAForm()
+        ' Before the folder is set the database cannot be opened: no labels.
+        Dim early As New App
+        Assert.Null(early.GetLabelItems("ABC"))
+
         Dim app As New App With {.LBFolder = mstrLB}
         Assert.Equal({"ABC:エービーシー カーゴ", "XYZ:XYZ LOGISTICS"}, Forwarders(app.GetForwarders(True)))
         Assert.Equal({"コンビ標準 1/1/1", "コンビULD 1/2/2", "コンビ呼出名 1/4/3", "マスタ標準 2/1/1", "マスタ付加情報 2/2/2",

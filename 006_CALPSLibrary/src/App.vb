@@ -214,12 +214,12 @@ Public Class App
         Catch ex As Exception
             Return Nothing
         Finally
-            If recAll.IsClosed = False Then recAll.Close()
-            If recComi.IsClosed = False Then recComi.Close()
-            If recMst.IsClosed = False Then recMst.Close()
-            If recHouse.IsClosed = False Then recHouse.Close()
-            If recAir.IsClosed = False Then recAir.Close()
-            If recSea.IsClosed = False Then recSea.Close()
+            If Not recAll Is Nothing AndAlso recAll.IsClosed = False Then recAll.Close()
+            If Not recComi Is Nothing AndAlso recComi.IsClosed = False Then recComi.Close()
+            If Not recMst Is Nothing AndAlso recMst.IsClosed = False Then recMst.Close()
+            If Not recHouse Is Nothing AndAlso recHouse.IsClosed = False Then recHouse.Close()
+            If Not recAir Is Nothing AndAlso recAir.IsClosed = False Then recAir.Close()
+            If Not recSea Is Nothing AndAlso recSea.IsClosed = False Then recSea.Close()
         End Try
 
     End Function
