@@ -60,6 +60,8 @@ Public Class App
             Try
                 mcnLabelP.Open()
             Catch ex As Exception
+                ' Cleared so that the next call tries to open the database again.
+                mcnLabelP.ConnectionString = ""
                 Err.Raise(vbObjectError + 517, "CALPSLibrary App.GetForwarder", "データベースファイルを開くことができませんでした。")
                 mcnLabelP.Close()
                 Return Nothing
