@@ -15,9 +15,12 @@ Public Class LabelDatabaseTests
 
     <Fact>
     Public Sub GetForwardersAndGetLabelItems_ListTheForwardersAndTheLabelsThatHaveAForm()
-        ' Before the folder is set the database cannot be opened: no labels.
+        ' Before the folder is set the database cannot be opened: no labels, and an error.
         Dim early As New App
         Assert.Null(early.GetLabelItems("ABC"))
+        Assert.ThrowsAny(Of Exception)(Function() early.GetForwarders())
+        early.LBFolder = mstrLB
+        Assert.Equal({"ABC:エービーシー カーゴ", "XYZ:XYZ LOGISTICS"}, Forwarders(early.GetForwarders(True)))
 
         Dim app As New App With {.LBFolder = mstrLB}
         Assert.Equal({"ABC:エービーシー カーゴ", "XYZ:XYZ LOGISTICS"}, Forwarders(app.GetForwarders(True)))

@@ -86,7 +86,7 @@ Public Class App
             Loop
         Catch ex As Exception
         Finally
-            If rec.IsClosed = False Then rec.Close()
+            If Not rec Is Nothing AndAlso rec.IsClosed = False Then rec.Close()
         End Try
         Return mobjForwarders
 
