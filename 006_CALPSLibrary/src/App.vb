@@ -344,6 +344,7 @@ Public Class App
                 setting.EnabledPieces = rec("fNumPice")
                 setting.EnabledAddInfo = rec("fAddString")
             Loop
+            rec.Close()
         End With
         LabelItem.PrintSetting = setting
         Return LabelItem.PrintSetting
