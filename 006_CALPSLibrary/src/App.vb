@@ -480,6 +480,7 @@ Public Class App
                     setting.EnabledPieces = rec("fNumPice")
                     setting.EnabledAddInfo = rec("fAddString")
                 Loop
+                rec.Close()
             End With
         Next
 
