@@ -158,7 +158,7 @@ Public Class App
             Do While recMst.Read
                 With mobjLabelItems.Add("")
                     .ForwarderCode = ForwarderCode
-                    .LabelName = KanaNarrowToKanaWide(recMst("ラベル名称"))
+                    .LabelName = If(KanaNarrowToWide, KanaNarrowToKanaWide(recMst("ラベル名称").ToString), recMst("ラベル名称").ToString)
                     .RegNumber = CInt(recMst("登録番号").ToString)
                     .LabelMainType = CInt(recMst("ラベル種類").ToString)
                     .LabelSubType = CInt(recMst("ラベルタイプ").ToString)
@@ -190,7 +190,7 @@ Public Class App
             Do While recAir.Read
                 With mobjLabelItems.Add("")
                     .ForwarderCode = ForwarderCode
-                    .LabelName = KanaNarrowToKanaWide(recAir("ラベル名称"))
+                    .LabelName = If(KanaNarrowToWide, KanaNarrowToKanaWide(recAir("ラベル名称").ToString), recAir("ラベル名称").ToString)
                     .RegNumber = CInt(recAir("登録番号").ToString)
                     .LabelMainType = CInt(recAir("ラベル種類").ToString)
                     .LabelSubType = CInt(recAir("ラベルタイプ").ToString)
