@@ -78,7 +78,7 @@ Public Class frmMain
         Try
             dbConn.ConnectionString = constr
             dbConn.Open()
-        Catch ex As OleDbException
+        Catch ex As Exception
             MessageBox.Show("データベースファイルを開くことができません。" & vbCrLf & _
                             "PCを再起動して、再度実行してください。", _
                     "航空貨物ラベル作成 for LX-D5500 データベースファイルアップデートツール", _
