@@ -13,9 +13,7 @@ Public Class DbUpdateTests
 
             Assert.Equal({"データベースの構成の変更が完了しました。"}, Answering(AddressOf commit.PerformClick))
             For Each db As String In {"LabelP.mdb", "lblSAVE.mdb"}
-                Dim columns As String = Sqlite(Path.Combine(lb, db),
-                    "SELECT group_concat(name) FROM (SELECT name FROM pragma_table_info('MST_コンビラベル') UNION ALL SELECT name FROM pragma_table_info('MST_ハウスラベル')) WHERE name LIKE '%7'")
-                Assert.Equal("bar前付加7,bar後付加7,bar付加順7,bar前付加7,bar後付加7,bar付加順7,barNo7", columns)
+                Assert.Equal(SEVENTH_COLUMNS, Sqlite(Path.Combine(lb, db), SEVENTH_COLUMNS_SQL))
             Next
 
             ' Now 005 writes a forwarder with seven barcodes, and 006 reads the seventh back.
@@ -40,6 +38,30 @@ Public Class DbUpdateTests
         End Using
         Directory.Delete(root, True)
     End Sub
+
+    <Fact>
+    Public Sub Update_FinishesWhatAnEarlierRunLeftHalfDone()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "DbUpdate" & Guid.NewGuid().ToString("N"))
+        Dim lb As String = MakeSampleFolder(root)
+        ' Only the combined-label table has its columns, as after a run that stopped half-way.
+        For Each db As String In {"LabelP.mdb", "lblSAVE.mdb"}
+            Sqlite(Path.Combine(lb, db), "ALTER TABLE MST_コンビラベル ADD COLUMN bar前付加7 TEXT(1); " &
+                   "ALTER TABLE MST_コンビラベル ADD COLUMN bar後付加7 TEXT(1); ALTER TABLE MST_コンビラベル ADD COLUMN bar付加順7 Integer")
+        Next
+        Using form As New AircargoLabelDbUpdate.frmMain
+            form.Show()
+            form.Controls.Find("txtFolder", True)(0).Text = lb
+            Assert.Equal({"データベースの構成の変更が完了しました。"}, Answering(AddressOf CType(form.Controls.Find("cmdCommit", True)(0), Button).PerformClick))
+        End Using
+        For Each db As String In {"LabelP.mdb", "lblSAVE.mdb"}
+            Assert.Equal(SEVENTH_COLUMNS, Sqlite(Path.Combine(lb, db), SEVENTH_COLUMNS_SQL))
+        Next
+        Directory.Delete(root, True)
+    End Sub
+
+    Private Const SEVENTH_COLUMNS As String = "bar前付加7,bar後付加7,bar付加順7,bar前付加7,bar後付加7,bar付加順7,barNo7"
+    Private Const SEVENTH_COLUMNS_SQL As String =
+        "SELECT group_concat(name) FROM (SELECT name FROM pragma_table_info('MST_コンビラベル') UNION ALL SELECT name FROM pragma_table_info('MST_ハウスラベル')) WHERE name LIKE '%7'"
 
     Private Shared Function Sqlite(db As String, sql As String) As String
         Dim info As New ProcessStartInfo("sqlite3", $"""{db}"" ""{sql}""") With {

@@ -20,6 +20,7 @@ Public Class frmMain
         Dim constr As String
         Dim dbConn2 As OleDbConnection
         Dim constr2 As String
+        Dim blnAltered As Boolean
 
         strFolder = txtFolder.Text
         strDbFileName = strFolder & "\LabelP.mdb"
@@ -87,27 +88,33 @@ Public Class frmMain
             Exit Sub
         End Try
 
-        ' A failure of the first ALTER is taken to mean the columns already exist, so the run
-        ' stops here and the save file is never touched.
+        ' An ALTER that fails because its columns are already there was done by an earlier run
+        ' and is passed over, so a run that stopped half-way is finished by the next one. Any
+        ' other failure is shown and ends the run.
         Try
             cmd = New OleDbCommand(strSQL1, dbConn)
             cmd.ExecuteNonQuery()
+            blnAltered = True
+        Catch ex As OleDbException When HasColumn(dbConn, "MST_コンビラベル", "bar付加順7")
         Catch ex As OleDbException
-            'このPCのデータベースは既に構成が変更されています。
-            MessageBox.Show("このPCのデータベースは既に構成が変更されています。", _
+            MessageBox.Show("データベースの構成を変更できませんでした。" & vbCrLf & ex.Message, _
                     "航空貨物ラベル作成 for LX-D5500 データベースファイルアップデートツール", _
                      MessageBoxButtons.OK, _
-                     MessageBoxIcon.Information)
+                     MessageBoxIcon.Exclamation)
             dbConn.Close()
             Exit Sub
         End Try
 
-        ' The combined-label table is already altered by now; any failure here closes the
-        ' connection and exits without a message.
         Try
             cmd = New OleDbCommand(strSQL2, dbConn)
             cmd.ExecuteNonQuery()
+            blnAltered = True
+        Catch ex As OleDbException When HasColumn(dbConn, "MST_ハウスラベル", "barNo7")
         Catch ex As Exception
+            MessageBox.Show("データベースの構成を変更できませんでした。" & vbCrLf & ex.Message, _
+                    "航空貨物ラベル作成 for LX-D5500 データベースファイルアップデートツール", _
+                     MessageBoxButtons.OK, _
+                     MessageBoxIcon.Exclamation)
             dbConn.Close()
             Exit Sub
         End Try
@@ -121,23 +128,24 @@ Public Class frmMain
             dbConn2.ConnectionString = constr2
             dbConn2.Open()
         Catch ex As OleDbException
-            MessageBox.Show("データベースの構成の変更が完了しました。", _
+            MessageBox.Show(If(blnAltered, "データベースの構成の変更が完了しました。", "このPCのデータベースは既に構成が変更されています。"), _
                     "航空貨物ラベル作成 for LX-D5500 データベースファイルアップデートツール", _
                      MessageBoxButtons.OK, _
                      MessageBoxIcon.Information)
             Exit Sub
         End Try
 
-        ' Failures on the save file also end with the completion message, since the main database
-        ' has already been altered.
+        ' The save file's ALTERs are taken as the main database's are.
         Try
             cmd = New OleDbCommand(strSQL1, dbConn2)
             cmd.ExecuteNonQuery()
+            blnAltered = True
+        Catch ex As OleDbException When HasColumn(dbConn2, "MST_コンビラベル", "bar付加順7")
         Catch ex As OleDbException
-            MessageBox.Show("データベースの構成の変更が完了しました。", _
+            MessageBox.Show("データベースの構成を変更できませんでした。" & vbCrLf & ex.Message, _
                     "航空貨物ラベル作成 for LX-D5500 データベースファイルアップデートツール", _
                      MessageBoxButtons.OK, _
-                     MessageBoxIcon.Information)
+                     MessageBoxIcon.Exclamation)
             dbConn2.Close()
             Exit Sub
         End Try
@@ -145,20 +153,36 @@ Public Class frmMain
         Try
             cmd = New OleDbCommand(strSQL2, dbConn2)
             cmd.ExecuteNonQuery()
+            blnAltered = True
+        Catch ex As OleDbException When HasColumn(dbConn2, "MST_ハウスラベル", "barNo7")
         Catch ex As Exception
-            MessageBox.Show("データベースの構成の変更が完了しました。", _
+            MessageBox.Show("データベースの構成を変更できませんでした。" & vbCrLf & ex.Message, _
                     "航空貨物ラベル作成 for LX-D5500 データベースファイルアップデートツール", _
                      MessageBoxButtons.OK, _
-                     MessageBoxIcon.Information)
+                     MessageBoxIcon.Exclamation)
             dbConn2.Close()
             Exit Sub
         End Try
 
         dbConn2.Close()
 
-        MessageBox.Show("データベースの構成の変更が完了しました。", _
+        ' The database is told to be updated before only when every table already had its columns.
+        MessageBox.Show(If(blnAltered, "データベースの構成の変更が完了しました。", "このPCのデータベースは既に構成が変更されています。"), _
                     "航空貨物ラベル作成 for LX-D5500 データベースファイルアップデートツール", _
                      MessageBoxButtons.OK, _
                      MessageBoxIcon.Information)
     End Sub
+
+    ''' <summary>
+    ''' True when the table already has the column, as after an earlier run of its ALTER.
+    ''' </summary>
+    Private Function HasColumn(ByVal dbConn As OleDbConnection, ByVal strTable As String, ByVal strColumn As String) As Boolean
+        Try
+            Dim cmd As New OleDbCommand("SELECT " & strColumn & " FROM " & strTable & " WHERE 1 = 0", dbConn)
+            cmd.ExecuteReader().Close()
+            Return True
+        Catch ex As OleDbException
+            Return False
+        End Try
+    End Function
 End Class
