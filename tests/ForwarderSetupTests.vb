@@ -9,14 +9,17 @@ Public Class ForwarderSetupTests
     Public Sub Import_AddsTheForwarderWithItsLabelsAndForms()
         Dim root As String = Path.Combine(Path.GetTempPath(), "ForwarderSetup" & Guid.NewGuid().ToString("N"))
         Dim lb As String = MakeSampleFolder(root)
-        Dim frm As New ForwarderSetup.frmForwarderSetup
+        Dim frm As ForwarderSetup.frmForwarderSetup = Nothing
+        ' As the program opens it (start mode 0), with the file and folder filled in; then OK.
+        Dim import = Function(name As String) As List(Of String)
+                         frm = New ForwarderSetup.frmForwarderSetup
+                         frm.Show()
+                         frm.Controls("txtFile").Text = Path.Combine(ProjectFolder(), "stubs", "samples", "forwarder", name, name & ".cf5")
+                         frm.Controls("txtFolder").Text = lb
+                         Return Answering(Sub() CType(frm.Controls("cmdOK"), Button).PerformClick())
+                     End Function
 
-        ' As the program opens it (start mode 0), with the file and folder filled in.
-        frm.Show()
-        frm.Controls("txtFile").Text = Path.Combine(ProjectFolder(), "stubs", "samples", "forwarder", "OCN", "OCN.cf5")
-        frm.Controls("txtFolder").Text = lb
-        Assert.Equal({"OCN : オーシャン トランスポート を追加しました。"},
-                     Answering(Sub() CType(frm.Controls("cmdOK"), Button).PerformClick()))
+        Assert.Equal({"OCN : オーシャン トランスポート を追加しました。"}, import("OCN"))
         Assert.True(frm.IsDisposed)
 
         Dim app As New App With {.LBFolder = lb}
@@ -26,12 +29,7 @@ Public Class ForwarderSetupTests
 
         ' SKY's seven barcodes need the database updated by 004 first: the failure is told and the
         ' form closes.
-        frm = New ForwarderSetup.frmForwarderSetup
-        frm.Show()
-        frm.Controls("txtFile").Text = Path.Combine(ProjectFolder(), "stubs", "samples", "forwarder", "SKY", "SKY.cf5")
-        frm.Controls("txtFolder").Text = lb
-        Assert.Equal({"SKY : スカイ エクスプレス の追加に失敗しました。"},
-                     Answering(Sub() CType(frm.Controls("cmdOK"), Button).PerformClick()))
+        Assert.Equal({"SKY : スカイ エクスプレス の追加に失敗しました。"}, import("SKY"))
         Assert.True(frm.IsDisposed)
         Directory.Delete(root, True)
     End Sub
