@@ -35,6 +35,13 @@ Public Class CarrierSetupTests
         Assert.True(frm.Visible)
         Assert.Equal(lines, File.ReadAllLines(ini))
         frm.Close()
+
+        ' With no Files folder beside the file the logo copy fails: that is told and the form closes.
+        Dim alone As String = Path.Combine(mstrRoot, "OZ988.cc5")
+        File.Copy(cc5, alone)
+        frm = ShowSetup(alone, lb)
+        Assert.Equal("OZ-988 : アシアナ航空 の追加に失敗しました。", Answering(Sub() ClickOK(frm)).Last())
+        Assert.True(frm.IsDisposed)
     End Sub
 
     <Fact>
@@ -74,6 +81,12 @@ Public Class CarrierSetupTests
         Assert.True(setup.SetIniStringArrays("[AIRLINECODE]", "988=OZ", 6, "988=OZ,OZ988", ini))
         Assert.Equal({"[AIRLINE]", "JL=131,JL131", "", "[AIRLINECODE]", "131=JL,JL999", "205=NH,NH205", "988=OZ,OZ988", "",
                       "[Distination]", "RED=001,0"}, File.ReadAllLines(ini))
+
+        ' A section with no entries yet, before another header and at the end of the file.
+        File.WriteAllLines(ini, {"[AIRLINECODE]", "[Distination]"})
+        Assert.True(setup.SetIniStringArrays("[AIRLINECODE]", "988=OZ", 6, "988=OZ,OZ988", ini))
+        Assert.Empty(Answering(Sub() setup.SetIniStringArrays("[Distination]", "RED=00", 6, "RED=001,0", ini)))
+        Assert.Equal({"[AIRLINECODE]", "988=OZ,OZ988", "[Distination]", "RED=001,0"}, File.ReadAllLines(ini))
     End Sub
 
     Private Function WriteIni() As String

@@ -15,6 +15,13 @@ Public Class LabelDatabaseTests
 
     <Fact>
     Public Sub GetForwardersAndGetLabelItems_ListTheForwardersAndTheLabelsThatHaveAForm()
+        ' Before the folder is set the database cannot be opened: no labels, and an error.
+        Dim early As New App
+        Assert.Null(early.GetLabelItems("ABC"))
+        Assert.ThrowsAny(Of Exception)(Function() early.GetForwarders())
+        early.LBFolder = mstrLB
+        Assert.Equal({"ABC:エービーシー カーゴ", "XYZ:XYZ LOGISTICS"}, Forwarders(early.GetForwarders(True)))
+
         Dim app As New App With {.LBFolder = mstrLB}
         Assert.Equal({"ABC:エービーシー カーゴ", "XYZ:XYZ LOGISTICS"}, Forwarders(app.GetForwarders(True)))
         Assert.Equal({"コンビ標準 1/1/1", "コンビULD 1/2/2", "コンビ呼出名 1/4/3", "マスタ標準 2/1/1", "マスタ付加情報 2/2/2",
@@ -47,6 +54,7 @@ Public Class LabelDatabaseTests
         Dim setup As New ForwarderSetupLibrary.ForwarderSetupLibrary With {.Forwarder = NewForwarder("NEW", "ﾆｭｰ", 6)}
 
         Assert.Equal(1, setup.SetForwarderName(app, file))
+        Assert.Equal("", OpenedAs(Path.Combine(mstrLB, "LabelP.mdb")))
         Assert.Equal({"ABC:ｴｰﾋﾞｰｼｰ ｶｰｺﾞ", "NEW:ﾆｭｰ", "XYZ:XYZ LOGISTICS"}, Forwarders(app.GetForwarders()))
         Assert.Equal({"NEW COMBI 1/1/1", "NEW MASTER 2/1/1", "NEW HOUSE 3/4/1"}, Labels(app.GetLabelItems("NEW")))
         Assert.Equal("NEWC1.frm", IO.File.ReadAllText(Path.Combine(mstrLB, "Form", "NEWC1.frm")))
@@ -111,6 +119,15 @@ Public Class LabelDatabaseTests
             IO.File.WriteAllText(Path.Combine(dir, "Files", form), form)
         Next
         Return Path.Combine(dir, "NEW.cf5")
+    End Function
+
+    ' The handles (under /proc) this process holds on file; empty when it holds none.
+    Private Shared Function OpenedAs(file As String) As String
+        Dim info As New ProcessStartInfo("find", $"/proc/{Process.GetCurrentProcess().Id}/fd -lname ""{file}""") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p As Process = Process.Start(info)
+            Return p.StandardOutput.ReadToEnd().Trim()
+        End Using
     End Function
 
     Private Shared Function Forwarders(list As Forwarders) As String()

@@ -141,6 +141,8 @@ Public Class frmCarrierSetup
                 ' fetches external entities or resources.
                 objXmlSettings.DtdProcessing = DtdProcessing.Prohibit
                 objXmlSettings.XmlResolver = Nothing
+                ' The reader closes the file stream, also when the file cannot be read.
+                objXmlSettings.CloseInput = True
                 Using objXmlReader As XmlReader = XmlReader.Create(objFilestream, objXmlSettings)
                     mobjCarrier = CType(objXmlSerializer.Deserialize(objXmlReader), CALPSLibrary.Carrier)
                 End Using
@@ -183,7 +185,7 @@ Public Class frmCarrierSetup
                         Me.Close()
 
                     Case 2
-                        mblnOK = False
+                        mblnOK = True
                         If mintStartMode = 0 Then
                             MsgBox(.Carrier.TwoLetter & "-" & .Carrier.ThreeCode & " : " & _
                                     objClApp.KanaNarrowToKanaWide(.Carrier.Name) & " の追加に失敗しました。", _

@@ -60,6 +60,8 @@ Public Class App
             Try
                 mcnLabelP.Open()
             Catch ex As Exception
+                ' Cleared so that the next call tries to open the database again.
+                mcnLabelP.ConnectionString = ""
                 Err.Raise(vbObjectError + 517, "CALPSLibrary App.GetForwarder", "データベースファイルを開くことができませんでした。")
                 mcnLabelP.Close()
                 Return Nothing
@@ -84,7 +86,7 @@ Public Class App
             Loop
         Catch ex As Exception
         Finally
-            If rec.IsClosed = False Then rec.Close()
+            If Not rec Is Nothing AndAlso rec.IsClosed = False Then rec.Close()
         End Try
         Return mobjForwarders
 
@@ -156,7 +158,7 @@ Public Class App
             Do While recMst.Read
                 With mobjLabelItems.Add("")
                     .ForwarderCode = ForwarderCode
-                    .LabelName = KanaNarrowToKanaWide(recMst("ラベル名称"))
+                    .LabelName = If(KanaNarrowToWide, KanaNarrowToKanaWide(recMst("ラベル名称").ToString), recMst("ラベル名称").ToString)
                     .RegNumber = CInt(recMst("登録番号").ToString)
                     .LabelMainType = CInt(recMst("ラベル種類").ToString)
                     .LabelSubType = CInt(recMst("ラベルタイプ").ToString)
@@ -188,7 +190,7 @@ Public Class App
             Do While recAir.Read
                 With mobjLabelItems.Add("")
                     .ForwarderCode = ForwarderCode
-                    .LabelName = KanaNarrowToKanaWide(recAir("ラベル名称"))
+                    .LabelName = If(KanaNarrowToWide, KanaNarrowToKanaWide(recAir("ラベル名称").ToString), recAir("ラベル名称").ToString)
                     .RegNumber = CInt(recAir("登録番号").ToString)
                     .LabelMainType = CInt(recAir("ラベル種類").ToString)
                     .LabelSubType = CInt(recAir("ラベルタイプ").ToString)
@@ -214,12 +216,12 @@ Public Class App
         Catch ex As Exception
             Return Nothing
         Finally
-            If recAll.IsClosed = False Then recAll.Close()
-            If recComi.IsClosed = False Then recComi.Close()
-            If recMst.IsClosed = False Then recMst.Close()
-            If recHouse.IsClosed = False Then recHouse.Close()
-            If recAir.IsClosed = False Then recAir.Close()
-            If recSea.IsClosed = False Then recSea.Close()
+            If Not recAll Is Nothing AndAlso recAll.IsClosed = False Then recAll.Close()
+            If Not recComi Is Nothing AndAlso recComi.IsClosed = False Then recComi.Close()
+            If Not recMst Is Nothing AndAlso recMst.IsClosed = False Then recMst.Close()
+            If Not recHouse Is Nothing AndAlso recHouse.IsClosed = False Then recHouse.Close()
+            If Not recAir Is Nothing AndAlso recAir.IsClosed = False Then recAir.Close()
+            If Not recSea Is Nothing AndAlso recSea.IsClosed = False Then recSea.Close()
         End Try
 
     End Function
@@ -342,6 +344,7 @@ Public Class App
                 setting.EnabledPieces = rec("fNumPice")
                 setting.EnabledAddInfo = rec("fAddString")
             Loop
+            rec.Close()
         End With
         LabelItem.PrintSetting = setting
         Return LabelItem.PrintSetting
@@ -477,6 +480,7 @@ Public Class App
                     setting.EnabledPieces = rec("fNumPice")
                     setting.EnabledAddInfo = rec("fAddString")
                 Loop
+                rec.Close()
             End With
         Next
 

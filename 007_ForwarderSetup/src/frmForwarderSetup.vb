@@ -126,6 +126,7 @@ Public Class frmForwarderSetup
             ' A file that fails to deserialize leaves Forwarder as Nothing and shows no message
             ' here. The file name is updated only when deserialization succeeds.
             mobjForwarder = Nothing
+            If Not fsInput Is Nothing Then fsInput.Close()
         End Try
 
         ' In mode 0 the chosen folder is pushed into ClApp. In mode 1 it was read from ClApp at
@@ -152,7 +153,7 @@ Public Class frmForwarderSetup
                     End If
                     Me.Close()
                 Case 2
-                    mblnOK = False
+                    mblnOK = True
                     If mintStartMode = 0 Then
                         MsgBox(.Forwarder.Code + " : " + clApp.KanaNarrowToKanaWide(.Forwarder.Name) + " の追加に失敗しました。", MsgBoxStyle.Information, Application.ProductName)
                     End If
