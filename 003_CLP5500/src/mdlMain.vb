@@ -114,8 +114,8 @@ Module mdlMain
 
         Else
 
-            ' Passes only when the first seven digits mod 7 equal the eighth character. Example: 1234567 mod 7 = 5, so "12345675" passes
-            ' and "12345670" fails.
+            ' Passes only when the first seven digits mod 7 equal the eighth character. Example:
+            ' 1234567 mod 7 = 5, so "12345675" passes and "12345670" fails.
             If CStr(CLng(sSeven.Substring(0, 7)) Mod 7) = sSeven.Substring(7, 1) Then
                 CheckSeven = True
             Else
