@@ -39,7 +39,7 @@ Public Class frmCarrierSetup
 
         ' StartMode must be set before the form loads. Any value other than 0 or 1 leaves the
         ' folder box empty.
-        If mintStartMode = 1 Then
+        If mintStartMode = EnumStartMode.ImportMode Then
 
             txtFolder.BackColor = System.Drawing.SystemColors.Control
             txtFolder.Text = mobjClApp.LBFolder
@@ -172,7 +172,7 @@ Public Class frmCarrierSetup
                 mintResult = .SetCarrierName(mobjClApp, strCC5File)
 
                 Select Case mintResult
-                    Case 1  '正常終了
+                    Case EnumCarrierSetupResult.Success  '正常終了
                         mblnOK = True
                         ' Driverからの会社名設定はここでメッセージ表示
                         If mintStartMode = 0 Then
@@ -184,7 +184,7 @@ Public Class frmCarrierSetup
                         End If
                         Me.Close()
 
-                    Case 2
+                    Case EnumCarrierSetupResult.ErrConnect
                         mblnOK = True
                         If mintStartMode = 0 Then
                             MsgBox(.Carrier.TwoLetter & "-" & .Carrier.ThreeCode & " : " & _
@@ -194,7 +194,7 @@ Public Class frmCarrierSetup
                         Me.Close()
 
 
-                    Case 3
+                    Case EnumCarrierSetupResult.Cancel
                         mblnOK = False
                     Case 4
                         MsgBox("選択したファイルはキャリア定義ファイルではありません。", _
