@@ -37,7 +37,7 @@ Public Class frmForwarderSetup
 
         ' StartMode must be set before Load. Mode 1 takes the folder from ClApp, mode 0 takes it
         ' from the saved setting, and any other value leaves the text box unchanged.
-        If mintStartMode = 1 Then
+        If mintStartMode = EnumStartMode.ImportMode Then
             txtFolder.BackColor = System.Drawing.SystemColors.Control
             txtFolder.Text = mobjClApp.LBFolder
             Me.ShowIcon = False
@@ -146,19 +146,19 @@ Public Class frmForwarderSetup
             ' to the file button. Any other value leaves mblnOK True, so OK's DialogResult closes
             ' the form.
             Select Case mintResult
-                Case 1
+                Case EnumForwarderSetupResult.Success
                     mblnOK = True
                     If mintStartMode = 0 Then
                         MsgBox(.Forwarder.Code + " : " + clApp.KanaNarrowToKanaWide(.Forwarder.Name) + " を追加しました。", MsgBoxStyle.Information, Application.ProductName)
                     End If
                     Me.Close()
-                Case 2
+                Case EnumForwarderSetupResult.ErrConnect
                     mblnOK = True
                     If mintStartMode = 0 Then
                         MsgBox(.Forwarder.Code + " : " + clApp.KanaNarrowToKanaWide(.Forwarder.Name) + " の追加に失敗しました。", MsgBoxStyle.Information, Application.ProductName)
                     End If
                     Me.Close()
-                Case 3
+                Case EnumForwarderSetupResult.Cancel
                     mblnOK = False
                 Case 4
                     MsgBox("選択したファイルはフォワーダー定義ファイルではありません。", MsgBoxStyle.Exclamation, Application.ProductName)
