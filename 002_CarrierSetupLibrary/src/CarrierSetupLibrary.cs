@@ -1,5 +1,4 @@
 using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Runtime.InteropServices;
 
@@ -33,7 +32,7 @@ namespace CarrierSetupLibrary
 		/// </summary>
 		public int SetCarrierName(CALPSLibrary.App objClApp, string sCarrierFilePath)
 		{
-			int ret = default(int);
+			int ret = 0;
 			bool ret2 = false;
 			CALPSLibrary.clsIni clIni = new CALPSLibrary.clsIni(objClApp.DriverFile);
             CALPSLibrary.Carrier objCarrier = null;
@@ -49,7 +48,7 @@ namespace CarrierSetupLibrary
                 else {
                     // The comparison is exact and case-sensitive, so any other spelling of the
                     // model name is refused.
-                    if (Operators.CompareString(this.mobjCarrier.PrinterType, "Canon LX-D5500", false) != 0) {
+                    if (this.mobjCarrier.PrinterType != "Canon LX-D5500") {
                         return 5;
                     }
                     else {
@@ -99,7 +98,6 @@ namespace CarrierSetupLibrary
                             }
                         } 
                         clIni.Close();
-                        objCarrier = null;
                     }
                 }
             }
@@ -134,10 +132,10 @@ namespace CarrierSetupLibrary
 							continue;
 						}
 						//セッション終了判定 --->次のセッションになる
-						if (Operators.CompareString("[", iniData[i].Substring(0, 1), false) == 0) {
+						if (iniData[i].Substring(0, 1) == "[") {
 							break;
 						}
-						if (iniData[i].Length >= iKeyLen && Operators.CompareString(sKey, iniData[i].Substring(0, iKeyLen), false) == 0) {
+						if (iniData[i].Length >= iKeyLen && sKey == iniData[i].Substring(0, iKeyLen)) {
 							sOutData = iniData[i];
 							lRet = i;
 							break;
@@ -179,17 +177,17 @@ namespace CarrierSetupLibrary
 					}
 
 					if (bRetSession) {
-						if (Operators.CompareString(iniData[lLoop].Trim(), "", false) == 0) {
+						if (iniData[lLoop].Trim() == "") {
 
 						}
 						else {
 							//セッション終了判定 --->次のセッションになる
 							//:最終レコードを残しておく
-							if (Operators.CompareString("[", iniData[lLoop].Substring(0, 1), false) == 0) {
+							if (iniData[lLoop].Substring(0, 1) == "[") {
 								break;
 							}
 							if (iniData[lLoop].Trim().Length >= iKeyLen) {
-								if (Operators.CompareString(sKey, iniData[lLoop].Substring(0, iKeyLen), false) == 0) {
+								if (sKey == iniData[lLoop].Substring(0, iKeyLen)) {
 									//キーが存在するので標準？の書き込み(上書き）
 
 									iniData[lLoop] = sSetData;
@@ -241,16 +239,16 @@ namespace CarrierSetupLibrary
 		/// </summary>
 		public bool ExistSameData(string sSection, string sKey, string pIniPath = "")
 		{
-			bool bRetVal = default(bool);
+			bool bRetVal = false;
 			bool bRetSession = false;
 
 			string[] iniData = System.IO.File.ReadAllLines(pIniPath);
             for (int lLoop = 0; lLoop <= iniData.Length - 1; lLoop++)
             {
 
-				if (Operators.ConditionalCompareObjectGreater(iniData[lLoop].ToString().Length, 0, false) && Operators.CompareString(iniData[lLoop].ToString().Substring(0, 1), "[", false) == 0)
+				if (iniData[lLoop].Length > 0 && iniData[lLoop].Substring(0, 1) == "[")
 				{
-					if (Operators.CompareString(iniData[lLoop].ToString(), sSection, false) == 0)
+					if (iniData[lLoop] == sSection)
 					{
 						bRetSession = true;
 					}
@@ -267,7 +265,7 @@ namespace CarrierSetupLibrary
 				{
 					if (bRetSession)
 					{
-						if (Operators.CompareString(iniData[lLoop].ToString(), sKey, false) == 0)
+						if (iniData[lLoop] == sKey)
 						{
 							bRetVal = true;
 							break;
