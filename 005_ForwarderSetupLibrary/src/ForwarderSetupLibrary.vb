@@ -41,13 +41,13 @@ Public Class ForwarderSetupLibrary
         ClApp = New CALPSLibrary.App
 
         ' フォワーダオブジェクトの存在をチェックする
-        If mobjForwarder Is Nothing Then Return CType(4, Integer)
+        If mobjForwarder Is Nothing Then Return 4
 
         ' フォワーダオブジェクト PrinterType プロパティをチェックする
-        If mobjForwarder.PrinterType Is Nothing Then Return CType(5, Integer)
+        If mobjForwarder.PrinterType Is Nothing Then Return 5
 
         ' フォワーダオブジェクト PrinterType プロパティと動作環境の整合をチェックする
-        If mobjForwarder.PrinterType <> "Canon LX-D5500" Then Return CType(5, Integer)
+        If mobjForwarder.PrinterType <> "Canon LX-D5500" Then Return 5
 
         ' データベース接続
         Cn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & objClApp.LabelP
@@ -59,7 +59,7 @@ Public Class ForwarderSetupLibrary
             If Me.ExistForwarder(Cn, mobjForwarder.Code) Then
                 ' Cancel returns 3 before the transaction starts, so nothing is written.
                 If MsgBox("既に " & mobjForwarder.Code & " : " & ClApp.KanaNarrowToKanaWide(mobjForwarder.Name) & " は登録されています。" & ControlChars.CrLf & ControlChars.CrLf & _
-                          "上書きしてよろしいですか?", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Return CType(3, Integer)
+                          "上書きしてよろしいですか?", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Return 3
                 ' Update2 = True makes UpdateMstForwarder issue an UPDATE of the name; False makes
                 ' it INSERT a new row. Update starts True on both paths so the step chain runs.
                 Update = True
