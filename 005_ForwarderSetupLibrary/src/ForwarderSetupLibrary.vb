@@ -181,9 +181,6 @@ Public Class ForwarderSetupLibrary
         ' Loop カウンタ
         Dim i As Integer
 
-        ' デフォルトアセンブリ設定
-        Dim returnValue As Boolean = False
-
         ' 関連テーブルレコード削除処理
         buf(0) = "DELETE "
         ' Rows for this code are deleted first, so the INSERT below replaces the forwarder's
@@ -305,7 +302,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstCombiLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim buf As String
         Dim intCount As Integer
         Dim i As Integer
@@ -353,7 +349,7 @@ Public Class ForwarderSetupLibrary
         Next
 
         ' Reached only when every INSERT succeeded, including when there were none.
-        Return returnValue
+        Return True
 
     End Function
 
@@ -365,7 +361,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstMasterLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim intCount As Integer
         Dim i As Integer
 
@@ -391,7 +386,7 @@ Public Class ForwarderSetupLibrary
             End If
         Next
 
-        Return returnValue
+        Return True
 
     End Function
 
@@ -403,7 +398,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstHouseLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim buf As String
         Dim intCount As Integer
         Dim i As Integer
@@ -441,7 +435,7 @@ Public Class ForwarderSetupLibrary
             End If
         Next
 
-        Return returnValue
+        Return True
     End Function
 
     ''' <summary>
@@ -452,7 +446,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstCasemarkLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim intCount As Integer
         Dim i As Integer
 
@@ -477,7 +470,7 @@ Public Class ForwarderSetupLibrary
             End If
         Next
 
-        Return returnValue
+        Return True
     End Function
 
     ''' <summary>
@@ -488,7 +481,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstBarcodeLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim intCount As Integer
         Dim i As Integer
 
@@ -513,7 +505,7 @@ Public Class ForwarderSetupLibrary
             End If
         Next
 
-        Return returnValue
+        Return True
 
     End Function
 
