@@ -229,7 +229,6 @@ Public Class ForwarderSetupLibrary
                     arrBarcodeLabelFile.Add(objPrintSetting.File)
                     arrBarcodeLabelSize.Add(objPrintSetting.LabelSubType)
             End Select
-            objPrintSetting = Nothing
         Next
 
         ' SQL文の組立
