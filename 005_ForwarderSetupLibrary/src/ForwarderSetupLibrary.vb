@@ -30,10 +30,7 @@ Public Class ForwarderSetupLibrary
         ' beside it.
         Dim ClApp As CALPSLibrary.App                       ' ユーティリティクラス
         Dim Cn As New OleDb.OleDbConnection                 ' SQLコネクションオブジェクト
-        Dim CMD As New OleDb.OleDbCommand                   ' SQLデータコマンドオブジェクト
-        Dim DR As OleDb.OleDbDataReader                     ' SQLデータリーダーオブジェクト
         Dim Tran As System.Data.OleDb.OleDbTransaction      ' データベーストランザクションオブジェクト
-        Dim buf() As String
         Dim Update As Boolean, Update2 As Boolean           ' 更新フラグ
 
         ' This local App is used only to convert the forwarder name shown in the overwrite
