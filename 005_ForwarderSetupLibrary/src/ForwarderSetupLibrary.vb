@@ -30,10 +30,7 @@ Public Class ForwarderSetupLibrary
         ' beside it.
         Dim ClApp As CALPSLibrary.App                       ' ユーティリティクラス
         Dim Cn As New OleDb.OleDbConnection                 ' SQLコネクションオブジェクト
-        Dim CMD As New OleDb.OleDbCommand                   ' SQLデータコマンドオブジェクト
-        Dim DR As OleDb.OleDbDataReader                     ' SQLデータリーダーオブジェクト
         Dim Tran As System.Data.OleDb.OleDbTransaction      ' データベーストランザクションオブジェクト
-        Dim buf() As String
         Dim Update As Boolean, Update2 As Boolean           ' 更新フラグ
 
         ' This local App is used only to convert the forwarder name shown in the overwrite
@@ -41,13 +38,13 @@ Public Class ForwarderSetupLibrary
         ClApp = New CALPSLibrary.App
 
         ' フォワーダオブジェクトの存在をチェックする
-        If mobjForwarder Is Nothing Then Return CType(4, Integer)
+        If mobjForwarder Is Nothing Then Return 4
 
         ' フォワーダオブジェクト PrinterType プロパティをチェックする
-        If mobjForwarder.PrinterType Is Nothing Then Return CType(5, Integer)
+        If mobjForwarder.PrinterType Is Nothing Then Return 5
 
         ' フォワーダオブジェクト PrinterType プロパティと動作環境の整合をチェックする
-        If mobjForwarder.PrinterType <> "Canon LX-D5500" Then Return CType(5, Integer)
+        If mobjForwarder.PrinterType <> "Canon LX-D5500" Then Return 5
 
         ' データベース接続
         Cn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & objClApp.LabelP
@@ -59,7 +56,7 @@ Public Class ForwarderSetupLibrary
             If Me.ExistForwarder(Cn, mobjForwarder.Code) Then
                 ' Cancel returns 3 before the transaction starts, so nothing is written.
                 If MsgBox("既に " & mobjForwarder.Code & " : " & ClApp.KanaNarrowToKanaWide(mobjForwarder.Name) & " は登録されています。" & ControlChars.CrLf & ControlChars.CrLf & _
-                          "上書きしてよろしいですか?", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Return CType(3, Integer)
+                          "上書きしてよろしいですか?", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Return 3
                 ' Update2 = True makes UpdateMstForwarder issue an UPDATE of the name; False makes
                 ' it INSERT a new row. Update starts True on both paths so the step chain runs.
                 Update = True
@@ -181,9 +178,6 @@ Public Class ForwarderSetupLibrary
         ' Loop カウンタ
         Dim i As Integer
 
-        ' デフォルトアセンブリ設定
-        Dim returnValue As Boolean = False
-
         ' 関連テーブルレコード削除処理
         buf(0) = "DELETE "
         ' Rows for this code are deleted first, so the INSERT below replaces the forwarder's
@@ -232,7 +226,6 @@ Public Class ForwarderSetupLibrary
                     arrBarcodeLabelFile.Add(objPrintSetting.File)
                     arrBarcodeLabelSize.Add(objPrintSetting.LabelSubType)
             End Select
-            objPrintSetting = Nothing
         Next
 
         ' SQL文の組立
@@ -305,7 +298,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstCombiLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim buf As String
         Dim intCount As Integer
         Dim i As Integer
@@ -353,7 +345,7 @@ Public Class ForwarderSetupLibrary
         Next
 
         ' Reached only when every INSERT succeeded, including when there were none.
-        Return returnValue
+        Return True
 
     End Function
 
@@ -365,7 +357,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstMasterLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim intCount As Integer
         Dim i As Integer
 
@@ -391,7 +382,7 @@ Public Class ForwarderSetupLibrary
             End If
         Next
 
-        Return returnValue
+        Return True
 
     End Function
 
@@ -403,7 +394,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstHouseLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim buf As String
         Dim intCount As Integer
         Dim i As Integer
@@ -441,7 +431,7 @@ Public Class ForwarderSetupLibrary
             End If
         Next
 
-        Return returnValue
+        Return True
     End Function
 
     ''' <summary>
@@ -452,7 +442,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstCasemarkLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim intCount As Integer
         Dim i As Integer
 
@@ -477,7 +466,7 @@ Public Class ForwarderSetupLibrary
             End If
         Next
 
-        Return returnValue
+        Return True
     End Function
 
     ''' <summary>
@@ -488,7 +477,6 @@ Public Class ForwarderSetupLibrary
     ''' <remarks></remarks>
     Private Function UpdateMstBarcodeLabel(ByVal Cn As System.Data.OleDb.OleDbConnection, ByVal Trans As System.Data.OleDb.OleDbTransaction) As Boolean
         Dim strSQL As String                                ' SQL文
-        Dim returnValue As Boolean = True                   ' デフォルトアセンブリ設定
         Dim intCount As Integer
         Dim i As Integer
 
@@ -513,7 +501,7 @@ Public Class ForwarderSetupLibrary
             End If
         Next
 
-        Return returnValue
+        Return True
 
     End Function
 
