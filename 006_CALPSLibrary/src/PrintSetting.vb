@@ -37,7 +37,7 @@ Public Class PrintSetting
     ''' <summary>
     ''' This array is Nothing until assigned, so callers must check before indexing.
     ''' </summary>
-    Private mblnBarcodes() As Barcode       'バーコードデータ
+    Private mobjBarcodes() As Barcode       'バーコードデータ
 
     Property Form() As String
         Get
@@ -191,10 +191,10 @@ Public Class PrintSetting
         Get
             ' The stored array itself is returned, not a copy, so changing its elements changes
             ' this setting.
-            Barcodes = mblnBarcodes
+            Barcodes = mobjBarcodes
         End Get
         Set(ByVal Value As Barcode())
-            mblnBarcodes = Value
+            mobjBarcodes = Value
         End Set
     End Property
 
