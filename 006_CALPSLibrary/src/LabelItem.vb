@@ -20,7 +20,7 @@
     ''' </summary>
     Public Key As String
 
-    Private mstrApp As CALPSLibrary.App
+    Private mobjApp As CALPSLibrary.App
     Private mstrForwarderCode As String         'DB.荷主CD
     Private mintRegNumber As Integer            'DB.登録番号
     ''' <summary>
