@@ -604,24 +604,24 @@ Public Class App
 
     Public Function KanaNarrowToKanaWide(Target As String) As String
         Dim strBuf As String = ""
-        Dim str1 As String
-        Dim str2 As String
+        Dim strItem As String
+        Dim strNext As String
         Dim strTar As String
 
         strTar = Target
         Do While Len(strTar) > 0
-            str1 = Left(strTar, 1)
-            If Asc(str1) >= 161 And Asc(str1) <= 221 Then
+            strItem = Left(strTar, 1)
+            If Asc(strItem) >= 161 And Asc(strItem) <= 221 Then
                 If Len(strTar) > 1 Then
-                    str2 = Mid(strTar, 2, 1)
-                    If Asc(str2) = 222 Or Asc(str2) = 223 Then
-                        str1 = Left(strTar, 2)
+                    strNext = Mid(strTar, 2, 1)
+                    If Asc(strNext) = 222 Or Asc(strNext) = 223 Then
+                        strItem = Left(strTar, 2)
                         strTar = Right(strTar, Len(strTar) - 1)
                     End If
                 End If
-                str1 = StrConv(str1, VbStrConv.Wide)
+                strItem = StrConv(strItem, VbStrConv.Wide)
             End If
-            strBuf = strBuf + str1
+            strBuf = strBuf + strItem
             strTar = Right(strTar, Len(strTar) - 1)
         Loop
         Return strBuf
