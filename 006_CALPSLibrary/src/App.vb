@@ -96,15 +96,15 @@ Public Class App
         Dim cmdAll As New OleDbCommand
         Dim cmdComi As New OleDbCommand
         Dim cmdMst As New OleDbCommand
+        Dim cmdMstSub As New OleDbCommand
         Dim cmdHouse As New OleDbCommand
-        Dim cmdAir As New OleDbCommand
-        Dim cmdSea As New OleDbCommand
+        Dim cmdHouseSub As New OleDbCommand
         Dim recAll As OleDbDataReader = Nothing
         Dim recComi As OleDbDataReader = Nothing
         Dim recMst As OleDbDataReader = Nothing
+        Dim recMstSub As OleDbDataReader = Nothing
         Dim recHouse As OleDbDataReader = Nothing
-        Dim recAir As OleDbDataReader = Nothing
-        Dim recSea As OleDbDataReader = Nothing
+        Dim recHouseSub As OleDbDataReader = Nothing
         Dim objItem As LabelItem
 
         Try
@@ -152,9 +152,9 @@ Public Class App
             cmdMst.CommandText = My.Resources.STR_SQL0021 + ForwarderCode + My.Resources.STR_SQL0002
             recMst = cmdMst.ExecuteReader
             ' メインリストに追加
-            cmdHouse = mcnLabelP.CreateCommand
-            cmdHouse.CommandText = My.Resources.STR_SQL0031 + ForwarderCode + My.Resources.STR_SQL0032 + ForwarderCode + My.Resources.STR_SQL0033
-            recHouse = cmdHouse.ExecuteReader
+            cmdMstSub = mcnLabelP.CreateCommand
+            cmdMstSub.CommandText = My.Resources.STR_SQL0031 + ForwarderCode + My.Resources.STR_SQL0032 + ForwarderCode + My.Resources.STR_SQL0033
+            recMstSub = cmdMstSub.ExecuteReader
             Do While recMst.Read
                 With mobjLabelItems.Add("")
                     .ForwarderCode = ForwarderCode
@@ -165,12 +165,12 @@ Public Class App
                 End With
             Loop
             ' サブリストとマージする（有効ならサブリストへのリンク設定）
-            Do While recHouse.Read
+            Do While recMstSub.Read
                 For Each objItem In mobjLabelItems
                     With objItem
-                        If (recHouse("登録番号").ToString = .RegNumber And
-                            recHouse("ラベル種類").ToString = .LabelMainType And
-                            recHouse("ラベルタイプ").ToString = .LabelSubType) Then
+                        If (recMstSub("登録番号").ToString = .RegNumber And
+                            recMstSub("ラベル種類").ToString = .LabelMainType And
+                            recMstSub("ラベルタイプ").ToString = .LabelSubType) Then
                             .Target = True
                             Exit For
                         End If
@@ -179,30 +179,30 @@ Public Class App
             Loop
 
             ' [LBF05M コピー作成時（エア切り替え）]
-            cmdAir = mcnLabelP.CreateCommand
-            cmdAir.CommandText = My.Resources.STR_SQL0041 + ForwarderCode + My.Resources.STR_SQL0002
-            recAir = cmdAir.ExecuteReader
+            cmdHouse = mcnLabelP.CreateCommand
+            cmdHouse.CommandText = My.Resources.STR_SQL0041 + ForwarderCode + My.Resources.STR_SQL0002
+            recHouse = cmdHouse.ExecuteReader
             ' メインリストに追加
-            cmdSea = mcnLabelP.CreateCommand
-            cmdSea.CommandText = My.Resources.STR_SQL0051 + ForwarderCode + My.Resources.STR_SQL0052 + ForwarderCode + My.Resources.STR_SQL0053 + ForwarderCode +
+            cmdHouseSub = mcnLabelP.CreateCommand
+            cmdHouseSub.CommandText = My.Resources.STR_SQL0051 + ForwarderCode + My.Resources.STR_SQL0052 + ForwarderCode + My.Resources.STR_SQL0053 + ForwarderCode +
                                   My.Resources.STR_SQL0054 + ForwarderCode + My.Resources.STR_SQL0055 + ForwarderCode + My.Resources.STR_SQL0056
-            recSea = cmdSea.ExecuteReader
-            Do While recAir.Read
+            recHouseSub = cmdHouseSub.ExecuteReader
+            Do While recHouse.Read
                 With mobjLabelItems.Add("")
                     .ForwarderCode = ForwarderCode
-                    .LabelName = If(KanaNarrowToWide, KanaNarrowToKanaWide(recAir("ラベル名称").ToString), recAir("ラベル名称").ToString)
-                    .RegNumber = CInt(recAir("登録番号").ToString)
-                    .LabelMainType = CInt(recAir("ラベル種類").ToString)
-                    .LabelSubType = CInt(recAir("ラベルタイプ").ToString)
+                    .LabelName = If(KanaNarrowToWide, KanaNarrowToKanaWide(recHouse("ラベル名称").ToString), recHouse("ラベル名称").ToString)
+                    .RegNumber = CInt(recHouse("登録番号").ToString)
+                    .LabelMainType = CInt(recHouse("ラベル種類").ToString)
+                    .LabelSubType = CInt(recHouse("ラベルタイプ").ToString)
                 End With
             Loop
             ' サブリストとマージする（有効ならサブリストへのリンク設定）
-            Do While recSea.Read
+            Do While recHouseSub.Read
                 For Each objItem In mobjLabelItems
                     With objItem
-                        If (recSea("登録番号").ToString = .RegNumber And
-                            recSea("ラベル種類").ToString = .LabelMainType And
-                            recSea("ラベルタイプ").ToString = .LabelSubType) Then
+                        If (recHouseSub("登録番号").ToString = .RegNumber And
+                            recHouseSub("ラベル種類").ToString = .LabelMainType And
+                            recHouseSub("ラベルタイプ").ToString = .LabelSubType) Then
                             .Target = True
                             Exit For
                         End If
@@ -219,9 +219,9 @@ Public Class App
             If Not recAll Is Nothing AndAlso recAll.IsClosed = False Then recAll.Close()
             If Not recComi Is Nothing AndAlso recComi.IsClosed = False Then recComi.Close()
             If Not recMst Is Nothing AndAlso recMst.IsClosed = False Then recMst.Close()
+            If Not recMstSub Is Nothing AndAlso recMstSub.IsClosed = False Then recMstSub.Close()
             If Not recHouse Is Nothing AndAlso recHouse.IsClosed = False Then recHouse.Close()
-            If Not recAir Is Nothing AndAlso recAir.IsClosed = False Then recAir.Close()
-            If Not recSea Is Nothing AndAlso recSea.IsClosed = False Then recSea.Close()
+            If Not recHouseSub Is Nothing AndAlso recHouseSub.IsClosed = False Then recHouseSub.Close()
         End Try
 
     End Function
