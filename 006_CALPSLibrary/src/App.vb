@@ -238,11 +238,11 @@ Public Class App
             ' フォーム取得
             Dim strRegNo As String = ""
             Select Case .LabelMainType
-                Case 1
+                Case LabelItem.eLabelMainType.All
                     strRegNo = "コンビ" + StrConv(.RegNumber, VbStrConv.Wide)
-                Case 2
+                Case LabelItem.eLabelMainType.MasterOnly
                     strRegNo = "マスタ" + StrConv(.RegNumber, VbStrConv.Wide)
-                Case 3
+                Case LabelItem.eLabelMainType.HouseOnly
                     strRegNo = "ハウス" + StrConv(.RegNumber, VbStrConv.Wide)
             End Select
             cmd.CommandText = "SELECT " + strRegNo + " FROM MST_フォーム WHERE フォワーダコード=?"
@@ -257,17 +257,17 @@ Public Class App
             ' バーコードの付加順の取り方は
             ' 　　文字型なので.Orderでソートをかけてから使用するかも
             Select Case .LabelMainType
-                Case 1
+                Case LabelItem.eLabelMainType.All
                     strFieldBase = "MST_コンビラベル"
-                Case 2
+                Case LabelItem.eLabelMainType.MasterOnly
                     strFieldBase = "MST_マスタラベル"
-                Case 3
+                Case LabelItem.eLabelMainType.HouseOnly
                     strFieldBase = "MST_ハウスラベル"
             End Select
             cmd.CommandText = "SELECT * FROM " + strFieldBase + " WHERE フォワーダコード=? AND 登録番号=" + CStr(.RegNumber) + " AND ラベルタイプ=" + CStr(.LabelSubType)
             rec = cmd.ExecuteReader
             Do While rec.Read
-                If .LabelMainType = 1 Or .LabelMainType = 3 Then
+                If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.HouseOnly Then
                     ' フォームが「メイン」かつラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                     If IsDBNull(rec("HouseName")) = False Then setting.HouseName = rec("HouseName").ToString
                     setting.CheckHAWBNo = rec("fHAirWno")
@@ -276,14 +276,14 @@ Public Class App
                     setting.EnabledDevPieces = rec("fSNumPice")
                 End If
 
-                If .LabelMainType = 1 Or .LabelMainType = 2 Then
+                If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.MasterOnly Then
                     ' フォームが「メイン」または「マスタ」のとき必要なフィールド
                     setting.AirlineMethod = rec("fAirline")
                     setting.CheckMAWBNo = rec("fAirWno")
                     setting.CheckPieces = rec("fNumCheck")
                 End If
 
-                If .LabelMainType = 1 Or .LabelMainType = 3 Then
+                If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.HouseOnly Then
                     ' フォームが「メイン」またはラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                     ReDim objBarcode(6)
                     setting.Barcodes = objBarcode
@@ -373,11 +373,11 @@ Public Class App
                 ' フォーム取得
                 strRegNo = ""
                 Select Case .LabelMainType
-                    Case 1
+                    Case LabelItem.eLabelMainType.All
                         strRegNo = "コンビ" + StrConv(.RegNumber, VbStrConv.Wide)
-                    Case 2
+                    Case LabelItem.eLabelMainType.MasterOnly
                         strRegNo = "マスタ" + StrConv(.RegNumber, VbStrConv.Wide)
-                    Case 3
+                    Case LabelItem.eLabelMainType.HouseOnly
                         strRegNo = "ハウス" + StrConv(.RegNumber, VbStrConv.Wide)
                 End Select
                 cmd.CommandText = "SELECT " + strRegNo + " FROM MST_フォーム WHERE フォワーダコード=?"
@@ -393,17 +393,17 @@ Public Class App
                 ' 　　文字型なので.Orderでソートをかけてから使用するかも？
                 strFieldBase = ""
                 Select Case .LabelMainType
-                    Case 1
+                    Case LabelItem.eLabelMainType.All
                         strFieldBase = "MST_コンビラベル"
-                    Case 2
+                    Case LabelItem.eLabelMainType.MasterOnly
                         strFieldBase = "MST_マスタラベル"
-                    Case 3
+                    Case LabelItem.eLabelMainType.HouseOnly
                         strFieldBase = "MST_ハウスラベル"
                 End Select
                 cmd.CommandText = "SELECT * FROM " + strFieldBase + " WHERE フォワーダコード=? AND 登録番号=" + CStr(.RegNumber) + " AND ラベルタイプ=" + CStr(.LabelSubType)
                 rec = cmd.ExecuteReader
                 Do While rec.Read
-                    If .LabelMainType = 1 Or .LabelMainType = 3 Then
+                    If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.HouseOnly Then
                         ' フォームが「メイン」かつラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                         If IsDBNull(rec("HouseName")) = False Then setting.HouseName = rec("HouseName").ToString
                         setting.CheckHAWBNo = rec("fHAirWno")
@@ -412,14 +412,14 @@ Public Class App
                         setting.EnabledDevPieces = rec("fSNumPice")
                     End If
 
-                    If .LabelMainType = 1 Or .LabelMainType = 2 Then
+                    If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.MasterOnly Then
                         ' フォームが「メイン」または「マスタ」のとき必要なフィールド
                         setting.AirlineMethod = rec("fAirline")
                         setting.CheckMAWBNo = rec("fAirWno")
                         setting.CheckPieces = rec("fNumCheck")
                     End If
 
-                    If .LabelMainType = 1 Or .LabelMainType = 3 Then
+                    If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.HouseOnly Then
                         ' フォームが「メイン」またはラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                         ReDim objBarcode(6)
                         setting.Barcodes = objBarcode
