@@ -382,7 +382,7 @@ Public Class FreightData
                     Else
                         ' HouseName must not be Nothing on this path, because its Length is read.
                         If HouseName.Length = 3 And HAWBNo.Length = 8 Then
-                            strHAWB = HouseName.ToString & " " & HAWBNo.Substring(0, 4) & " " & HAWBNo.Substring(4, 4)
+                            strHAWB = HouseName & " " & HAWBNo.Substring(0, 4) & " " & HAWBNo.Substring(4, 4)
                         Else
                             ' HouseName "ABCD" with HAWBNo "1234567" gives "ABC D123 4567".
                             ' HouseName needs at least four characters and HAWBNo at least seven;
