@@ -668,7 +668,6 @@ Public Class FreightData
                 strPrintCommand = objBarcode.Header & String.Format("{0:0000}", PieceCount) & objBarcode.Footer
         End Select
 
-        objBarcode = Nothing
         Return strPrintCommand
     End Function
 

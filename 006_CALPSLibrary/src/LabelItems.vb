@@ -26,7 +26,6 @@
 
         'return the object created
         Add = objNewMember
-        objNewMember = Nothing
 
     End Function
 
