@@ -53,7 +53,6 @@ Public Class App
     Public Function GetForwarders(Optional KanaNarrowToWide As Boolean = False) As Forwarders
         Dim cmd As New OleDbCommand
         Dim rec As OleDbDataReader = Nothing
-        Dim frd As New Forwarder
 
         If mcnLabelP.ConnectionString.Length = 0 Then
             mcnLabelP.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + mstrLabelP

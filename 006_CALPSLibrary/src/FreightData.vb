@@ -217,14 +217,11 @@ Public Class FreightData
     ''' reference runs the base version, not this one.
     ''' </summary>
     Private Shadows Function CreatePrintCommandForm(ByVal FileName As String) As String
-        Dim strPrintCommand As String = ""
-        strPrintCommand = "|F" & FileName
-        Return strPrintCommand
+        Return "|F" & FileName
     End Function
 
     ''2007-11-21 印字カラーバック対応 追加
     Private Shadows Function CreatePrintCommandGraphic(ByVal BackColor As String) As String
-        Dim strPrintCommand As String = ""
         Dim sColor As String = ""
         ' The back color must be exactly three characters, otherwise no G command is written.
         ' EnabledColor gives |G021, and EnabledColor2 appends |G027 on the same line. With neither
@@ -672,12 +669,9 @@ Public Class FreightData
     End Function
 
     Private Shadows Function CreatePrintCommandPrintValue(ByVal PrintValue As String) As String
-        Dim strPrintCommand As String = ""
-
         ' The quantity is padded to four digits, so "1" gives "|P0001A1". The text must be
         ' numeric, or CInt throws.
-        strPrintCommand = "|P" & String.Format("{0:0000}", CInt(PrintValue)) & "A1"
-        Return strPrintCommand
+        Return "|P" & String.Format("{0:0000}", CInt(PrintValue)) & "A1"
     End Function
 
     ''' <summary>
