@@ -286,56 +286,56 @@ Public Class App
                     ' フォームが「メイン」またはラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                     ReDim objBarcode(6)
                     setting.Barcodes = objBarcode
-                    setting.Barcodes(0) = New Barcode
-                    setting.Barcodes(1) = New Barcode
-                    setting.Barcodes(2) = New Barcode
-                    setting.Barcodes(3) = New Barcode
-                    setting.Barcodes(4) = New Barcode
-                    setting.Barcodes(5) = New Barcode
-                    setting.Barcodes(6) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.Const) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.HLBarcode) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.NoChr) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.DestinationChr) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.PiecesChr) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.PieceCount) = New Barcode
                     On Error Resume Next
                     ' Dispatchには1ベースでBarcode配列を詰めるようにする
                     If rec("bar付加順1") >= 1 Then
-                        setting.Barcodes(0).No = CInt(rec("barNo1"))
-                        setting.Barcodes(0).Header = rec("bar前付加1").ToString
-                        setting.Barcodes(0).Body = rec("bar中付加1").ToString
-                        setting.Barcodes(0).Order = CInt(rec("bar付加順1"))
+                        setting.Barcodes(Barcode.enmBarcodes.Const).No = CInt(rec("barNo1"))
+                        setting.Barcodes(Barcode.enmBarcodes.Const).Header = rec("bar前付加1").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.Const).Body = rec("bar中付加1").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.Const).Order = CInt(rec("bar付加順1"))
                     End If
                     If rec("bar付加順2") >= 1 Then
-                        setting.Barcodes(1).No = CInt(rec("barNo2"))
-                        setting.Barcodes(1).Header = rec("bar前付加2").ToString
-                        setting.Barcodes(1).Footer = rec("bar後付加2").ToString
-                        setting.Barcodes(1).Order = CInt(rec("bar付加順2"))
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode).No = CInt(rec("barNo2"))
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Header = rec("bar前付加2").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Footer = rec("bar後付加2").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Order = CInt(rec("bar付加順2"))
                     End If
                     If rec("bar付加順3") >= 1 Then
-                        setting.Barcodes(2).No = CInt(rec("barNo3"))
-                        setting.Barcodes(2).Header = rec("bar前付加3").ToString
-                        setting.Barcodes(2).Footer = rec("bar後付加3").ToString
-                        setting.Barcodes(2).Order = CInt(rec("bar付加順3"))
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr).No = CInt(rec("barNo3"))
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr).Header = rec("bar前付加3").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr).Footer = rec("bar後付加3").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr).Order = CInt(rec("bar付加順3"))
                     End If
                     If rec("bar付加順4") >= 1 Then
-                        setting.Barcodes(3).No = CInt(rec("barNo4"))
-                        setting.Barcodes(3).Header = rec("bar前付加4").ToString
-                        setting.Barcodes(3).Footer = rec("bar後付加4").ToString
-                        setting.Barcodes(3).Order = CInt(rec("bar付加順4"))
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr).No = CInt(rec("barNo4"))
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Header = rec("bar前付加4").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Footer = rec("bar後付加4").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Order = CInt(rec("bar付加順4"))
                     End If
                     If rec("bar付加順5") >= 1 Then
-                        setting.Barcodes(4).No = CInt(rec("barNo5"))
-                        setting.Barcodes(4).Header = rec("bar前付加5").ToString
-                        setting.Barcodes(4).Footer = rec("bar後付加5").ToString
-                        setting.Barcodes(4).Order = CInt(rec("bar付加順5"))
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).No = CInt(rec("barNo5"))
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Header = rec("bar前付加5").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Footer = rec("bar後付加5").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Order = CInt(rec("bar付加順5"))
                     End If
                     If rec("bar付加順6") >= 1 Then
-                        setting.Barcodes(5).No = CInt(rec("barNo6"))
-                        setting.Barcodes(5).Header = rec("bar前付加6").ToString
-                        setting.Barcodes(5).Footer = rec("bar後付加6").ToString
-                        setting.Barcodes(5).Order = CInt(rec("bar付加順6"))
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr).No = CInt(rec("barNo6"))
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Header = rec("bar前付加6").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Footer = rec("bar後付加6").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Order = CInt(rec("bar付加順6"))
                     End If
                     If IsDBNull(rec("bar付加順7")) = False AndAlso rec("bar付加順7") >= 1 Then
-                        setting.Barcodes(6).No = CInt(rec("barNo7"))
-                        setting.Barcodes(6).Header = rec("bar前付加7").ToString
-                        setting.Barcodes(6).Footer = rec("bar後付加7").ToString
-                        setting.Barcodes(6).Order = CInt(rec("bar付加順7"))
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount).No = CInt(rec("barNo7"))
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount).Header = rec("bar前付加7").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount).Footer = rec("bar後付加7").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount).Order = CInt(rec("bar付加順7"))
                         setting.EnabledPieceNo = True
                     End If
                 End If
@@ -422,57 +422,57 @@ Public Class App
                         ' フォームが「メイン」またはラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                         ReDim objBarcode(6)
                         setting.Barcodes = objBarcode
-                        setting.Barcodes(0) = New Barcode
-                        setting.Barcodes(1) = New Barcode
-                        setting.Barcodes(2) = New Barcode
-                        setting.Barcodes(3) = New Barcode
-                        setting.Barcodes(4) = New Barcode
-                        setting.Barcodes(5) = New Barcode
-                        setting.Barcodes(6) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.Const) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount) = New Barcode
 
                         On Error Resume Next
                         ' Dispatchには1ベースでBarcode配列を詰めるようにする
                         If rec("bar付加順1") >= 1 Then
-                            setting.Barcodes(0).No = CInt(rec("barNo1"))
-                            setting.Barcodes(0).Header = rec("bar前付加1").ToString
-                            setting.Barcodes(0).Body = rec("bar中付加1").ToString
-                            setting.Barcodes(0).Order = CInt(rec("bar付加順1"))
+                            setting.Barcodes(Barcode.enmBarcodes.Const).No = CInt(rec("barNo1"))
+                            setting.Barcodes(Barcode.enmBarcodes.Const).Header = rec("bar前付加1").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.Const).Body = rec("bar中付加1").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.Const).Order = CInt(rec("bar付加順1"))
                         End If
                         If rec("bar付加順2") >= 1 Then
-                            setting.Barcodes(1).No = CInt(rec("barNo2"))
-                            setting.Barcodes(1).Header = rec("bar前付加2").ToString
-                            setting.Barcodes(1).Footer = rec("bar後付加2").ToString
-                            setting.Barcodes(1).Order = CInt(rec("bar付加順2"))
+                            setting.Barcodes(Barcode.enmBarcodes.HLBarcode).No = CInt(rec("barNo2"))
+                            setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Header = rec("bar前付加2").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Footer = rec("bar後付加2").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Order = CInt(rec("bar付加順2"))
                         End If
                         If rec("bar付加順3") >= 1 Then
-                            setting.Barcodes(2).No = CInt(rec("barNo3"))
-                            setting.Barcodes(2).Header = rec("bar前付加3").ToString
-                            setting.Barcodes(2).Footer = rec("bar後付加3").ToString
-                            setting.Barcodes(2).Order = CInt(rec("bar付加順3"))
+                            setting.Barcodes(Barcode.enmBarcodes.NoChr).No = CInt(rec("barNo3"))
+                            setting.Barcodes(Barcode.enmBarcodes.NoChr).Header = rec("bar前付加3").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.NoChr).Footer = rec("bar後付加3").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.NoChr).Order = CInt(rec("bar付加順3"))
                         End If
                         If rec("bar付加順4") >= 1 Then
-                            setting.Barcodes(3).No = CInt(rec("barNo4"))
-                            setting.Barcodes(3).Header = rec("bar前付加4").ToString
-                            setting.Barcodes(3).Footer = rec("bar後付加4").ToString
-                            setting.Barcodes(3).Order = CInt(rec("bar付加順4"))
+                            setting.Barcodes(Barcode.enmBarcodes.DestinationChr).No = CInt(rec("barNo4"))
+                            setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Header = rec("bar前付加4").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Footer = rec("bar後付加4").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Order = CInt(rec("bar付加順4"))
                         End If
                         If rec("bar付加順5") >= 1 Then
-                            setting.Barcodes(4).No = CInt(rec("barNo5"))
-                            setting.Barcodes(4).Header = rec("bar前付加5").ToString
-                            setting.Barcodes(4).Footer = rec("bar後付加5").ToString
-                            setting.Barcodes(4).Order = CInt(rec("bar付加順5"))
+                            setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).No = CInt(rec("barNo5"))
+                            setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Header = rec("bar前付加5").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Footer = rec("bar後付加5").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Order = CInt(rec("bar付加順5"))
                         End If
                         If rec("bar付加順6") >= 1 Then
-                            setting.Barcodes(5).No = CInt(rec("barNo6"))
-                            setting.Barcodes(5).Header = rec("bar前付加6").ToString
-                            setting.Barcodes(5).Footer = rec("bar後付加6").ToString
-                            setting.Barcodes(5).Order = CInt(rec("bar付加順6"))
+                            setting.Barcodes(Barcode.enmBarcodes.PiecesChr).No = CInt(rec("barNo6"))
+                            setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Header = rec("bar前付加6").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Footer = rec("bar後付加6").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Order = CInt(rec("bar付加順6"))
                         End If
                         If rec("bar付加順7") >= 1 Then
-                            setting.Barcodes(6).No = CInt(rec("barNo7"))
-                            setting.Barcodes(6).Header = rec("bar前付加7").ToString
-                            setting.Barcodes(6).Footer = rec("bar後付加7").ToString
-                            setting.Barcodes(6).Order = CInt(rec("bar付加順7"))
+                            setting.Barcodes(Barcode.enmBarcodes.PieceCount).No = CInt(rec("barNo7"))
+                            setting.Barcodes(Barcode.enmBarcodes.PieceCount).Header = rec("bar前付加7").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.PieceCount).Footer = rec("bar後付加7").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.PieceCount).Order = CInt(rec("bar付加順7"))
                         End If
                     End If
                     ' マスタ以外の時にも必要なフィールド
