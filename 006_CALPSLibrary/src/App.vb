@@ -53,7 +53,6 @@ Public Class App
     Public Function GetForwarders(Optional KanaNarrowToWide As Boolean = False) As Forwarders
         Dim cmd As New OleDbCommand
         Dim rec As OleDbDataReader = Nothing
-        Dim frd As New Forwarder
 
         If mcnLabelP.ConnectionString.Length = 0 Then
             mcnLabelP.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + mstrLabelP
@@ -96,15 +95,15 @@ Public Class App
         Dim cmdAll As New OleDbCommand
         Dim cmdComi As New OleDbCommand
         Dim cmdMst As New OleDbCommand
+        Dim cmdMstSub As New OleDbCommand
         Dim cmdHouse As New OleDbCommand
-        Dim cmdAir As New OleDbCommand
-        Dim cmdSea As New OleDbCommand
+        Dim cmdHouseSub As New OleDbCommand
         Dim recAll As OleDbDataReader = Nothing
         Dim recComi As OleDbDataReader = Nothing
         Dim recMst As OleDbDataReader = Nothing
+        Dim recMstSub As OleDbDataReader = Nothing
         Dim recHouse As OleDbDataReader = Nothing
-        Dim recAir As OleDbDataReader = Nothing
-        Dim recSea As OleDbDataReader = Nothing
+        Dim recHouseSub As OleDbDataReader = Nothing
         Dim objItem As LabelItem
 
         Try
@@ -152,9 +151,9 @@ Public Class App
             cmdMst.CommandText = My.Resources.STR_SQL0021 + ForwarderCode + My.Resources.STR_SQL0002
             recMst = cmdMst.ExecuteReader
             ' メインリストに追加
-            cmdHouse = mcnLabelP.CreateCommand
-            cmdHouse.CommandText = My.Resources.STR_SQL0031 + ForwarderCode + My.Resources.STR_SQL0032 + ForwarderCode + My.Resources.STR_SQL0033
-            recHouse = cmdHouse.ExecuteReader
+            cmdMstSub = mcnLabelP.CreateCommand
+            cmdMstSub.CommandText = My.Resources.STR_SQL0031 + ForwarderCode + My.Resources.STR_SQL0032 + ForwarderCode + My.Resources.STR_SQL0033
+            recMstSub = cmdMstSub.ExecuteReader
             Do While recMst.Read
                 With mobjLabelItems.Add("")
                     .ForwarderCode = ForwarderCode
@@ -165,12 +164,12 @@ Public Class App
                 End With
             Loop
             ' サブリストとマージする（有効ならサブリストへのリンク設定）
-            Do While recHouse.Read
+            Do While recMstSub.Read
                 For Each objItem In mobjLabelItems
                     With objItem
-                        If (recHouse("登録番号").ToString = .RegNumber And
-                            recHouse("ラベル種類").ToString = .LabelMainType And
-                            recHouse("ラベルタイプ").ToString = .LabelSubType) Then
+                        If (recMstSub("登録番号").ToString = .RegNumber And
+                            recMstSub("ラベル種類").ToString = .LabelMainType And
+                            recMstSub("ラベルタイプ").ToString = .LabelSubType) Then
                             .Target = True
                             Exit For
                         End If
@@ -179,30 +178,30 @@ Public Class App
             Loop
 
             ' [LBF05M コピー作成時（エア切り替え）]
-            cmdAir = mcnLabelP.CreateCommand
-            cmdAir.CommandText = My.Resources.STR_SQL0041 + ForwarderCode + My.Resources.STR_SQL0002
-            recAir = cmdAir.ExecuteReader
+            cmdHouse = mcnLabelP.CreateCommand
+            cmdHouse.CommandText = My.Resources.STR_SQL0041 + ForwarderCode + My.Resources.STR_SQL0002
+            recHouse = cmdHouse.ExecuteReader
             ' メインリストに追加
-            cmdSea = mcnLabelP.CreateCommand
-            cmdSea.CommandText = My.Resources.STR_SQL0051 + ForwarderCode + My.Resources.STR_SQL0052 + ForwarderCode + My.Resources.STR_SQL0053 + ForwarderCode +
+            cmdHouseSub = mcnLabelP.CreateCommand
+            cmdHouseSub.CommandText = My.Resources.STR_SQL0051 + ForwarderCode + My.Resources.STR_SQL0052 + ForwarderCode + My.Resources.STR_SQL0053 + ForwarderCode +
                                   My.Resources.STR_SQL0054 + ForwarderCode + My.Resources.STR_SQL0055 + ForwarderCode + My.Resources.STR_SQL0056
-            recSea = cmdSea.ExecuteReader
-            Do While recAir.Read
+            recHouseSub = cmdHouseSub.ExecuteReader
+            Do While recHouse.Read
                 With mobjLabelItems.Add("")
                     .ForwarderCode = ForwarderCode
-                    .LabelName = If(KanaNarrowToWide, KanaNarrowToKanaWide(recAir("ラベル名称").ToString), recAir("ラベル名称").ToString)
-                    .RegNumber = CInt(recAir("登録番号").ToString)
-                    .LabelMainType = CInt(recAir("ラベル種類").ToString)
-                    .LabelSubType = CInt(recAir("ラベルタイプ").ToString)
+                    .LabelName = If(KanaNarrowToWide, KanaNarrowToKanaWide(recHouse("ラベル名称").ToString), recHouse("ラベル名称").ToString)
+                    .RegNumber = CInt(recHouse("登録番号").ToString)
+                    .LabelMainType = CInt(recHouse("ラベル種類").ToString)
+                    .LabelSubType = CInt(recHouse("ラベルタイプ").ToString)
                 End With
             Loop
             ' サブリストとマージする（有効ならサブリストへのリンク設定）
-            Do While recSea.Read
+            Do While recHouseSub.Read
                 For Each objItem In mobjLabelItems
                     With objItem
-                        If (recSea("登録番号").ToString = .RegNumber And
-                            recSea("ラベル種類").ToString = .LabelMainType And
-                            recSea("ラベルタイプ").ToString = .LabelSubType) Then
+                        If (recHouseSub("登録番号").ToString = .RegNumber And
+                            recHouseSub("ラベル種類").ToString = .LabelMainType And
+                            recHouseSub("ラベルタイプ").ToString = .LabelSubType) Then
                             .Target = True
                             Exit For
                         End If
@@ -219,9 +218,9 @@ Public Class App
             If Not recAll Is Nothing AndAlso recAll.IsClosed = False Then recAll.Close()
             If Not recComi Is Nothing AndAlso recComi.IsClosed = False Then recComi.Close()
             If Not recMst Is Nothing AndAlso recMst.IsClosed = False Then recMst.Close()
+            If Not recMstSub Is Nothing AndAlso recMstSub.IsClosed = False Then recMstSub.Close()
             If Not recHouse Is Nothing AndAlso recHouse.IsClosed = False Then recHouse.Close()
-            If Not recAir Is Nothing AndAlso recAir.IsClosed = False Then recAir.Close()
-            If Not recSea Is Nothing AndAlso recSea.IsClosed = False Then recSea.Close()
+            If Not recHouseSub Is Nothing AndAlso recHouseSub.IsClosed = False Then recHouseSub.Close()
         End Try
 
     End Function
@@ -238,11 +237,11 @@ Public Class App
             ' フォーム取得
             Dim strRegNo As String = ""
             Select Case .LabelMainType
-                Case 1
+                Case LabelItem.eLabelMainType.All
                     strRegNo = "コンビ" + StrConv(.RegNumber, VbStrConv.Wide)
-                Case 2
+                Case LabelItem.eLabelMainType.MasterOnly
                     strRegNo = "マスタ" + StrConv(.RegNumber, VbStrConv.Wide)
-                Case 3
+                Case LabelItem.eLabelMainType.HouseOnly
                     strRegNo = "ハウス" + StrConv(.RegNumber, VbStrConv.Wide)
             End Select
             cmd.CommandText = "SELECT " + strRegNo + " FROM MST_フォーム WHERE フォワーダコード=?"
@@ -257,17 +256,17 @@ Public Class App
             ' バーコードの付加順の取り方は
             ' 　　文字型なので.Orderでソートをかけてから使用するかも
             Select Case .LabelMainType
-                Case 1
+                Case LabelItem.eLabelMainType.All
                     strFieldBase = "MST_コンビラベル"
-                Case 2
+                Case LabelItem.eLabelMainType.MasterOnly
                     strFieldBase = "MST_マスタラベル"
-                Case 3
+                Case LabelItem.eLabelMainType.HouseOnly
                     strFieldBase = "MST_ハウスラベル"
             End Select
             cmd.CommandText = "SELECT * FROM " + strFieldBase + " WHERE フォワーダコード=? AND 登録番号=" + CStr(.RegNumber) + " AND ラベルタイプ=" + CStr(.LabelSubType)
             rec = cmd.ExecuteReader
             Do While rec.Read
-                If .LabelMainType = 1 Or .LabelMainType = 3 Then
+                If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.HouseOnly Then
                     ' フォームが「メイン」かつラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                     If IsDBNull(rec("HouseName")) = False Then setting.HouseName = rec("HouseName").ToString
                     setting.CheckHAWBNo = rec("fHAirWno")
@@ -276,67 +275,67 @@ Public Class App
                     setting.EnabledDevPieces = rec("fSNumPice")
                 End If
 
-                If .LabelMainType = 1 Or .LabelMainType = 2 Then
+                If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.MasterOnly Then
                     ' フォームが「メイン」または「マスタ」のとき必要なフィールド
                     setting.AirlineMethod = rec("fAirline")
                     setting.CheckMAWBNo = rec("fAirWno")
                     setting.CheckPieces = rec("fNumCheck")
                 End If
 
-                If .LabelMainType = 1 Or .LabelMainType = 3 Then
+                If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.HouseOnly Then
                     ' フォームが「メイン」またはラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                     ReDim objBarcode(6)
                     setting.Barcodes = objBarcode
-                    setting.Barcodes(0) = New Barcode
-                    setting.Barcodes(1) = New Barcode
-                    setting.Barcodes(2) = New Barcode
-                    setting.Barcodes(3) = New Barcode
-                    setting.Barcodes(4) = New Barcode
-                    setting.Barcodes(5) = New Barcode
-                    setting.Barcodes(6) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.Const) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.HLBarcode) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.NoChr) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.DestinationChr) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.PiecesChr) = New Barcode
+                    setting.Barcodes(Barcode.enmBarcodes.PieceCount) = New Barcode
                     On Error Resume Next
                     ' Dispatchには1ベースでBarcode配列を詰めるようにする
                     If rec("bar付加順1") >= 1 Then
-                        setting.Barcodes(0).No = CInt(rec("barNo1"))
-                        setting.Barcodes(0).Header = rec("bar前付加1").ToString
-                        setting.Barcodes(0).Body = rec("bar中付加1").ToString
-                        setting.Barcodes(0).Order = CInt(rec("bar付加順1"))
+                        setting.Barcodes(Barcode.enmBarcodes.Const).No = CInt(rec("barNo1"))
+                        setting.Barcodes(Barcode.enmBarcodes.Const).Header = rec("bar前付加1").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.Const).Body = rec("bar中付加1").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.Const).Order = CInt(rec("bar付加順1"))
                     End If
                     If rec("bar付加順2") >= 1 Then
-                        setting.Barcodes(1).No = CInt(rec("barNo2"))
-                        setting.Barcodes(1).Header = rec("bar前付加2").ToString
-                        setting.Barcodes(1).Footer = rec("bar後付加2").ToString
-                        setting.Barcodes(1).Order = CInt(rec("bar付加順2"))
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode).No = CInt(rec("barNo2"))
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Header = rec("bar前付加2").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Footer = rec("bar後付加2").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Order = CInt(rec("bar付加順2"))
                     End If
                     If rec("bar付加順3") >= 1 Then
-                        setting.Barcodes(2).No = CInt(rec("barNo3"))
-                        setting.Barcodes(2).Header = rec("bar前付加3").ToString
-                        setting.Barcodes(2).Footer = rec("bar後付加3").ToString
-                        setting.Barcodes(2).Order = CInt(rec("bar付加順3"))
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr).No = CInt(rec("barNo3"))
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr).Header = rec("bar前付加3").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr).Footer = rec("bar後付加3").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr).Order = CInt(rec("bar付加順3"))
                     End If
                     If rec("bar付加順4") >= 1 Then
-                        setting.Barcodes(3).No = CInt(rec("barNo4"))
-                        setting.Barcodes(3).Header = rec("bar前付加4").ToString
-                        setting.Barcodes(3).Footer = rec("bar後付加4").ToString
-                        setting.Barcodes(3).Order = CInt(rec("bar付加順4"))
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr).No = CInt(rec("barNo4"))
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Header = rec("bar前付加4").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Footer = rec("bar後付加4").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Order = CInt(rec("bar付加順4"))
                     End If
                     If rec("bar付加順5") >= 1 Then
-                        setting.Barcodes(4).No = CInt(rec("barNo5"))
-                        setting.Barcodes(4).Header = rec("bar前付加5").ToString
-                        setting.Barcodes(4).Footer = rec("bar後付加5").ToString
-                        setting.Barcodes(4).Order = CInt(rec("bar付加順5"))
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).No = CInt(rec("barNo5"))
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Header = rec("bar前付加5").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Footer = rec("bar後付加5").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Order = CInt(rec("bar付加順5"))
                     End If
                     If rec("bar付加順6") >= 1 Then
-                        setting.Barcodes(5).No = CInt(rec("barNo6"))
-                        setting.Barcodes(5).Header = rec("bar前付加6").ToString
-                        setting.Barcodes(5).Footer = rec("bar後付加6").ToString
-                        setting.Barcodes(5).Order = CInt(rec("bar付加順6"))
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr).No = CInt(rec("barNo6"))
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Header = rec("bar前付加6").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Footer = rec("bar後付加6").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Order = CInt(rec("bar付加順6"))
                     End If
                     If IsDBNull(rec("bar付加順7")) = False AndAlso rec("bar付加順7") >= 1 Then
-                        setting.Barcodes(6).No = CInt(rec("barNo7"))
-                        setting.Barcodes(6).Header = rec("bar前付加7").ToString
-                        setting.Barcodes(6).Footer = rec("bar後付加7").ToString
-                        setting.Barcodes(6).Order = CInt(rec("bar付加順7"))
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount).No = CInt(rec("barNo7"))
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount).Header = rec("bar前付加7").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount).Footer = rec("bar後付加7").ToString
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount).Order = CInt(rec("bar付加順7"))
                         setting.EnabledPieceNo = True
                     End If
                 End If
@@ -373,11 +372,11 @@ Public Class App
                 ' フォーム取得
                 strRegNo = ""
                 Select Case .LabelMainType
-                    Case 1
+                    Case LabelItem.eLabelMainType.All
                         strRegNo = "コンビ" + StrConv(.RegNumber, VbStrConv.Wide)
-                    Case 2
+                    Case LabelItem.eLabelMainType.MasterOnly
                         strRegNo = "マスタ" + StrConv(.RegNumber, VbStrConv.Wide)
-                    Case 3
+                    Case LabelItem.eLabelMainType.HouseOnly
                         strRegNo = "ハウス" + StrConv(.RegNumber, VbStrConv.Wide)
                 End Select
                 cmd.CommandText = "SELECT " + strRegNo + " FROM MST_フォーム WHERE フォワーダコード=?"
@@ -393,17 +392,17 @@ Public Class App
                 ' 　　文字型なので.Orderでソートをかけてから使用するかも？
                 strFieldBase = ""
                 Select Case .LabelMainType
-                    Case 1
+                    Case LabelItem.eLabelMainType.All
                         strFieldBase = "MST_コンビラベル"
-                    Case 2
+                    Case LabelItem.eLabelMainType.MasterOnly
                         strFieldBase = "MST_マスタラベル"
-                    Case 3
+                    Case LabelItem.eLabelMainType.HouseOnly
                         strFieldBase = "MST_ハウスラベル"
                 End Select
                 cmd.CommandText = "SELECT * FROM " + strFieldBase + " WHERE フォワーダコード=? AND 登録番号=" + CStr(.RegNumber) + " AND ラベルタイプ=" + CStr(.LabelSubType)
                 rec = cmd.ExecuteReader
                 Do While rec.Read
-                    If .LabelMainType = 1 Or .LabelMainType = 3 Then
+                    If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.HouseOnly Then
                         ' フォームが「メイン」かつラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                         If IsDBNull(rec("HouseName")) = False Then setting.HouseName = rec("HouseName").ToString
                         setting.CheckHAWBNo = rec("fHAirWno")
@@ -412,68 +411,68 @@ Public Class App
                         setting.EnabledDevPieces = rec("fSNumPice")
                     End If
 
-                    If .LabelMainType = 1 Or .LabelMainType = 2 Then
+                    If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.MasterOnly Then
                         ' フォームが「メイン」または「マスタ」のとき必要なフィールド
                         setting.AirlineMethod = rec("fAirline")
                         setting.CheckMAWBNo = rec("fAirWno")
                         setting.CheckPieces = rec("fNumCheck")
                     End If
 
-                    If .LabelMainType = 1 Or .LabelMainType = 3 Then
+                    If .LabelMainType = LabelItem.eLabelMainType.All Or .LabelMainType = LabelItem.eLabelMainType.HouseOnly Then
                         ' フォームが「メイン」またはラベルタイプが「マスタ」または「ハウス」のとき必要なフィールド
                         ReDim objBarcode(6)
                         setting.Barcodes = objBarcode
-                        setting.Barcodes(0) = New Barcode
-                        setting.Barcodes(1) = New Barcode
-                        setting.Barcodes(2) = New Barcode
-                        setting.Barcodes(3) = New Barcode
-                        setting.Barcodes(4) = New Barcode
-                        setting.Barcodes(5) = New Barcode
-                        setting.Barcodes(6) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.Const) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.HLBarcode) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.NoChr) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.DestinationChr) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.PiecesChr) = New Barcode
+                        setting.Barcodes(Barcode.enmBarcodes.PieceCount) = New Barcode
 
                         On Error Resume Next
                         ' Dispatchには1ベースでBarcode配列を詰めるようにする
                         If rec("bar付加順1") >= 1 Then
-                            setting.Barcodes(0).No = CInt(rec("barNo1"))
-                            setting.Barcodes(0).Header = rec("bar前付加1").ToString
-                            setting.Barcodes(0).Body = rec("bar中付加1").ToString
-                            setting.Barcodes(0).Order = CInt(rec("bar付加順1"))
+                            setting.Barcodes(Barcode.enmBarcodes.Const).No = CInt(rec("barNo1"))
+                            setting.Barcodes(Barcode.enmBarcodes.Const).Header = rec("bar前付加1").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.Const).Body = rec("bar中付加1").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.Const).Order = CInt(rec("bar付加順1"))
                         End If
                         If rec("bar付加順2") >= 1 Then
-                            setting.Barcodes(1).No = CInt(rec("barNo2"))
-                            setting.Barcodes(1).Header = rec("bar前付加2").ToString
-                            setting.Barcodes(1).Footer = rec("bar後付加2").ToString
-                            setting.Barcodes(1).Order = CInt(rec("bar付加順2"))
+                            setting.Barcodes(Barcode.enmBarcodes.HLBarcode).No = CInt(rec("barNo2"))
+                            setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Header = rec("bar前付加2").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Footer = rec("bar後付加2").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.HLBarcode).Order = CInt(rec("bar付加順2"))
                         End If
                         If rec("bar付加順3") >= 1 Then
-                            setting.Barcodes(2).No = CInt(rec("barNo3"))
-                            setting.Barcodes(2).Header = rec("bar前付加3").ToString
-                            setting.Barcodes(2).Footer = rec("bar後付加3").ToString
-                            setting.Barcodes(2).Order = CInt(rec("bar付加順3"))
+                            setting.Barcodes(Barcode.enmBarcodes.NoChr).No = CInt(rec("barNo3"))
+                            setting.Barcodes(Barcode.enmBarcodes.NoChr).Header = rec("bar前付加3").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.NoChr).Footer = rec("bar後付加3").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.NoChr).Order = CInt(rec("bar付加順3"))
                         End If
                         If rec("bar付加順4") >= 1 Then
-                            setting.Barcodes(3).No = CInt(rec("barNo4"))
-                            setting.Barcodes(3).Header = rec("bar前付加4").ToString
-                            setting.Barcodes(3).Footer = rec("bar後付加4").ToString
-                            setting.Barcodes(3).Order = CInt(rec("bar付加順4"))
+                            setting.Barcodes(Barcode.enmBarcodes.DestinationChr).No = CInt(rec("barNo4"))
+                            setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Header = rec("bar前付加4").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Footer = rec("bar後付加4").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.DestinationChr).Order = CInt(rec("bar付加順4"))
                         End If
                         If rec("bar付加順5") >= 1 Then
-                            setting.Barcodes(4).No = CInt(rec("barNo5"))
-                            setting.Barcodes(4).Header = rec("bar前付加5").ToString
-                            setting.Barcodes(4).Footer = rec("bar後付加5").ToString
-                            setting.Barcodes(4).Order = CInt(rec("bar付加順5"))
+                            setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).No = CInt(rec("barNo5"))
+                            setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Header = rec("bar前付加5").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Footer = rec("bar後付加5").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.DevPiecesChr).Order = CInt(rec("bar付加順5"))
                         End If
                         If rec("bar付加順6") >= 1 Then
-                            setting.Barcodes(5).No = CInt(rec("barNo6"))
-                            setting.Barcodes(5).Header = rec("bar前付加6").ToString
-                            setting.Barcodes(5).Footer = rec("bar後付加6").ToString
-                            setting.Barcodes(5).Order = CInt(rec("bar付加順6"))
+                            setting.Barcodes(Barcode.enmBarcodes.PiecesChr).No = CInt(rec("barNo6"))
+                            setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Header = rec("bar前付加6").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Footer = rec("bar後付加6").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.PiecesChr).Order = CInt(rec("bar付加順6"))
                         End If
                         If rec("bar付加順7") >= 1 Then
-                            setting.Barcodes(6).No = CInt(rec("barNo7"))
-                            setting.Barcodes(6).Header = rec("bar前付加7").ToString
-                            setting.Barcodes(6).Footer = rec("bar後付加7").ToString
-                            setting.Barcodes(6).Order = CInt(rec("bar付加順7"))
+                            setting.Barcodes(Barcode.enmBarcodes.PieceCount).No = CInt(rec("barNo7"))
+                            setting.Barcodes(Barcode.enmBarcodes.PieceCount).Header = rec("bar前付加7").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.PieceCount).Footer = rec("bar後付加7").ToString
+                            setting.Barcodes(Barcode.enmBarcodes.PieceCount).Order = CInt(rec("bar付加順7"))
                         End If
                     End If
                     ' マスタ以外の時にも必要なフィールド
@@ -604,24 +603,24 @@ Public Class App
 
     Public Function KanaNarrowToKanaWide(Target As String) As String
         Dim strBuf As String = ""
-        Dim str1 As String
-        Dim str2 As String
+        Dim strItem As String
+        Dim strNext As String
         Dim strTar As String
 
         strTar = Target
         Do While Len(strTar) > 0
-            str1 = Left(strTar, 1)
-            If Asc(str1) >= 161 And Asc(str1) <= 221 Then
+            strItem = Left(strTar, 1)
+            If Asc(strItem) >= 161 And Asc(strItem) <= 221 Then
                 If Len(strTar) > 1 Then
-                    str2 = Mid(strTar, 2, 1)
-                    If Asc(str2) = 222 Or Asc(str2) = 223 Then
-                        str1 = Left(strTar, 2)
+                    strNext = Mid(strTar, 2, 1)
+                    If Asc(strNext) = 222 Or Asc(strNext) = 223 Then
+                        strItem = Left(strTar, 2)
                         strTar = Right(strTar, Len(strTar) - 1)
                     End If
                 End If
-                str1 = StrConv(str1, VbStrConv.Wide)
+                strItem = StrConv(strItem, VbStrConv.Wide)
             End If
-            strBuf = strBuf + str1
+            strBuf = strBuf + strItem
             strTar = Right(strTar, Len(strTar) - 1)
         Loop
         Return strBuf
