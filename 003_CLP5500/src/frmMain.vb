@@ -62,7 +62,6 @@ Public Class frmMain
     ''' favourites. Closing here on failure ends the application through FormClosed.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Const ADD_FDGV = "ADD_ITEM"
 
         Dim intCount As Integer = 0
 
