@@ -39,7 +39,7 @@ Public Class clsXmlArrayList
         m_ArrayList.Sort(comparer)
 
         'XMLファイルの書き出し
-        ExpoetXMLFile()
+        ExportXMLFile()
     End Sub
 
     '--- RemoveAtメソッド ------------------------------------------------------
@@ -51,7 +51,7 @@ Public Class clsXmlArrayList
         m_ArrayList.RemoveAt(index)
 
         'XMLファイルの書き出し
-        ExpoetXMLFile()
+        ExportXMLFile()
     End Sub
     '--- RemoveAtメソッド ------------------------------------------------------
     '[引数]  object value : 要素
@@ -82,7 +82,7 @@ Public Class clsXmlArrayList
             m_ArrayList.RemoveAt(intCnt)
 
             'XMLファイルの書き出し
-            ExpoetXMLFile()
+            ExportXMLFile()
             blnRtn = True
         End If
 
@@ -99,7 +99,7 @@ Public Class clsXmlArrayList
         m_ArrayList.Clear()
 
         'XMLファイルの書き出し
-        ExpoetXMLFile()
+        ExportXMLFile()
     End Sub
 
     '--- Insertメソッド --------------------------------------------------------
@@ -111,7 +111,7 @@ Public Class clsXmlArrayList
     Public Sub Insert(ByVal index As Integer, ByVal value As Object)
         m_ArrayList.Insert(index, value)
         'XMLファイルの書き出し
-        ExpoetXMLFile()
+        ExportXMLFile()
 
     End Sub
 
@@ -131,7 +131,7 @@ Public Class clsXmlArrayList
         intRtn = intRtn + 1
 
         'XMLファイルの書き出し
-        ExpoetXMLFile()
+        ExportXMLFile()
 
         Return intRtn
 
@@ -160,7 +160,7 @@ Public Class clsXmlArrayList
 
 #Region " XMLIO "
 
-    Public Sub ExpoetXMLFile()
+    Public Sub ExportXMLFile()
         Dim streamFile As FileStream
         If m_serializer Is Nothing Then m_serializer = New XmlSerializer(GetType(ArrayList), m_typClass)
         Dim serializer As XmlSerializer = m_serializer
