@@ -28,7 +28,7 @@ Public Class frmMain
     ''' <summary>
     ''' Name under which each tab page's grid is looked up in its Controls.
     ''' </summary>
-    Private Const MSRT_FDGV = "FreightDataGridView"
+    Private Const MSTR_FDGV = "FreightDataGridView"
 
     ''' <summary>
     ''' Separator in tab captions and favourite texts. Readers split on "/" alone and trim.
@@ -152,9 +152,9 @@ Public Class frmMain
             ' Loading the favourites selected every default entry in turn, so the last one is
             ' showing. This reselects the first default entry returned by SetXmlItemData.
             tscFavorites.SelectedIndex = intCount
-            ' Controls(MSRT_FDGV) finds the grid by its Name, so the grid must carry that Name for
+            ' Controls(MSTR_FDGV) finds the grid by its Name, so the grid must carry that Name for
             ' this and every other lookup.
-            tabMain.TabPages(0).Controls(MSRT_FDGV).Focus()
+            tabMain.TabPages(0).Controls(MSTR_FDGV).Focus()
         Else
             With pctHowto
                 Try
@@ -177,7 +177,7 @@ Public Class frmMain
         ' Pages are removed from the last index down, so each removal leaves the indexes still to
         ' visit unchanged.
         For intCount = tabMain.TabPages.Count - 1 To 0 Step -1
-            tabMain.TabPages(intCount).Controls(MSRT_FDGV).Dispose()
+            tabMain.TabPages(intCount).Controls(MSTR_FDGV).Dispose()
             tabMain.TabPages.Remove(tabMain.TabPages(intCount))
         Next
 
@@ -457,7 +457,7 @@ Public Class frmMain
             End With
 
             ' 既にあるタブにはグリッドを重ねて作らない
-            If tbpFreightData.Controls(MSRT_FDGV) Is Nothing Then
+            If tbpFreightData.Controls(MSTR_FDGV) Is Nothing Then
             With dgeFreightDataGridView
                 objLabelItem = gobjClApp.LabelItems(intCount + 1)
                 ' The label item receives the start-up driver file and label folder before it goes
@@ -579,7 +579,7 @@ Public Class frmMain
         Dim dgeFreightDataGridView As FreightDataGridView
 
         For intCount = 0 To tabMain.TabPages.Count - 1
-            dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSRT_FDGV), FreightDataGridView)
+            dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSTR_FDGV), FreightDataGridView)
 
             dgeFreightDataGridView.FreightDataFont = My.Settings.FreightDataFont
             dgeFreightDataGridView.ForeColor = My.Settings.FreightDataForeColor
@@ -827,7 +827,7 @@ Public Class frmMain
                         Application.DoEvents()
 
                         ' The import always targets the grid of the selected tab.
-                        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSRT_FDGV), FreightDataGridView)
+                        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSTR_FDGV), FreightDataGridView)
                         arrImportData = dgeFreightDataGridView.ImportFreightData(fldImportDataFileDialog.FileName)
 
                         ' With a header row, one entry (or none) means the file held only the header;
@@ -884,7 +884,7 @@ Public Class frmMain
 
                         strTitle = .GetHeaderTitle()
                         UseWaitCursor = True
-                        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSRT_FDGV), FreightDataGridView)
+                        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSTR_FDGV), FreightDataGridView)
                         dgeFreightDataGridView.ExportFreightData(fldExportDataFileDialog.FileName, strTitle, .chkHeader.Checked)
                         UseWaitCursor = False
 
@@ -954,7 +954,7 @@ Public Class frmMain
             Exit Sub
         End If
 
-        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSRT_FDGV), FreightDataGridView)
+        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSTR_FDGV), FreightDataGridView)
 
         ' Every row is checked before anything prints. A single row whose PrintTarget1 Tag is "0"
         ' stops the whole run, and no label is sent.
@@ -1211,7 +1211,7 @@ Public Class frmMain
 
                 For intCount = 0 To tabMain.TabPages.Count - 1
                     ' Option changes apply to every open tab, not only to new ones.
-                    dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSRT_FDGV), FreightDataGridView)
+                    dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSTR_FDGV), FreightDataGridView)
                     dgeFreightDataGridView.UpperItems = My.Settings.UpperItems
                     dgeFreightDataGridView.DefaultPrintValue = My.Settings.DefaultPrintValue
                     dgeFreightDataGridView.EnabledUnknownCarrier = My.Settings.EnabledUnknownCarrier
@@ -1430,7 +1430,7 @@ Public Class frmMain
             Dim dgeFreightDataGridView As FreightDataGridView
 
             For intCount = 0 To tabMain.TabPages.Count - 1
-                dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSRT_FDGV), FreightDataGridView)
+                dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSTR_FDGV), FreightDataGridView)
 
                 dgeFreightDataGridView.FreightDataFont = My.Settings.FreightDataFont
                 dgeFreightDataGridView.ForeColor = My.Settings.FreightDataForeColor
@@ -1452,7 +1452,7 @@ Public Class frmMain
             Dim dgeFreightDataGridView As FreightDataGridView
 
             For intCount = 0 To tabMain.TabPages.Count - 1
-                dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSRT_FDGV), FreightDataGridView)
+                dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSTR_FDGV), FreightDataGridView)
 
                 dgeFreightDataGridView.CellBackColor = My.Settings.ColorBody
 
