@@ -33,7 +33,7 @@ Public Class frmMain
     ''' <summary>
     ''' Separator in tab captions and favourite texts. Readers split on "/" alone and trim.
     ''' </summary>
-    Private Const MSTR_LABEL_SPRIT = " / "
+    Private Const MSTR_LABEL_SPLIT = " / "
     ''' <summary>
     ''' Names favorite as the element type when m_arList is serialised.
     ''' </summary>
@@ -432,8 +432,8 @@ Public Class frmMain
 
             '-- 表示を更新
             strTabPageName = tscRequest.Text.Substring(0, InStr(tscRequest.Text, " ") - 1) & _
-                            MSTR_LABEL_SPRIT & tscForm.Text.Substring(0, InStr(tscForm.Text, " ") - 1) & _
-                            MSTR_LABEL_SPRIT & tscLabel.Text
+                            MSTR_LABEL_SPLIT & tscForm.Text.Substring(0, InStr(tscForm.Text, " ") - 1) & _
+                            MSTR_LABEL_SPLIT & tscLabel.Text
 
             ' The page name built above keeps only the code before the first space of each "Code
             ' Name" entry. For example, "ABC  Some Name", "XYZ  Other" and label "Label1" give
@@ -1005,7 +1005,7 @@ Public Class frmMain
         ' Favourite text is "code / code / label", so request and form are matched on their
         ' leading characters and the label exactly. When prefixes are equal, the first entry in
         ' sorted order wins.
-        Dim strValue As String() = Split(tscFavorites.Text, MSTR_LABEL_SPRIT)
+        Dim strValue As String() = Split(tscFavorites.Text, MSTR_LABEL_SPLIT)
 
         ' Mono は選択中の項目を削除したときにも -1 でここを呼ぶ（Windows は呼ばない）。
         If tscFavorites.SelectedIndex < 0 Then Exit Sub
@@ -1625,8 +1625,8 @@ Public Class frmMain
         Next
 
         For intCount = 0 To stXml.Length - 1
-            strTitle = stXml(intCount).Request.Substring(0, 3) & MSTR_LABEL_SPRIT
-            strTitle = strTitle & stXml(intCount).Form.Substring(0, 3) & MSTR_LABEL_SPRIT
+            strTitle = stXml(intCount).Request.Substring(0, 3) & MSTR_LABEL_SPLIT
+            strTitle = strTitle & stXml(intCount).Form.Substring(0, 3) & MSTR_LABEL_SPLIT
             strTitle = strTitle & stXml(intCount).Label
             Me.mnuFavorites.DropDownItems.Add(strTitle)
             ' These names carry the "ADD_ITEM" prefix, not "FavoritesItem", so ClrDropDownItems
@@ -1684,8 +1684,8 @@ Public Class frmMain
     Private Function EditItemData(ByVal item As favorite) As String
         Dim strText As String = ""
 
-        strText = strText & item.request.Substring(0, 3) & MSTR_LABEL_SPRIT
-        strText = strText & item.form.Substring(0, 3) & MSTR_LABEL_SPRIT
+        strText = strText & item.request.Substring(0, 3) & MSTR_LABEL_SPLIT
+        strText = strText & item.form.Substring(0, 3) & MSTR_LABEL_SPLIT
         strText = strText & item.label
 
         Return strText
