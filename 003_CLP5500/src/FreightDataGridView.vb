@@ -659,7 +659,7 @@ Public Class FreightDataGridView
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub dgeDataGridViewEx_RowsAdded1(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles dgeDataGridViewEx.RowsAdded
+    Private Sub dgeDataGridViewEx_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles dgeDataGridViewEx.RowsAdded
         ' The last row is the new-row placeholder, which receives the status images, the unknown
         ' logo and the default house name. The first placeholder (RowCount 1) is left alone.
         If sender.RowCount > 1 Then
