@@ -87,10 +87,10 @@ Public Class frmFavorites
         Next
         ' Row 0 cannot move up.
         If select_index > 0 AndAlso select_index < lvwFavorites.Items.Count Then
-            Dim obj As ListViewItem = lvwFavorites.Items(select_index)
+            Dim lstItem As ListViewItem = lvwFavorites.Items(select_index)
             ' The same item object is reinserted, so its subitems and checked state move with it.
             lvwFavorites.Items.RemoveAt(select_index)
-            lvwFavorites.Items.Insert(select_index - 1, obj)
+            lvwFavorites.Items.Insert(select_index - 1, lstItem)
         End If
     End Sub
 
@@ -104,9 +104,9 @@ Public Class frmFavorites
         Next
         ' Nothing selected gives Items.Count and the last row gives Count - 1; neither moves.
         If select_index < lvwFavorites.Items.Count - 1 Then
-            Dim obj As ListViewItem = lvwFavorites.Items(select_index)
+            Dim lstItem As ListViewItem = lvwFavorites.Items(select_index)
             lvwFavorites.Items.RemoveAt(select_index)
-            lvwFavorites.Items.Insert(select_index + 1, obj)
+            lvwFavorites.Items.Insert(select_index + 1, lstItem)
         End If
     End Sub
 

@@ -20,12 +20,12 @@ Module mdlMain
     Public gintUsePrinterType As Integer
 
     Public Function CheckTwoLetter(ByVal sCarrier As String) As String
-        Dim obj As New CALPSLibrary.clsIni(gobjClApp.DriverFile)
+        Dim objIni As New CALPSLibrary.clsIni(gobjClApp.DriverFile)
         Dim sTemp As String
-        sTemp = obj.GetIniString("AIRLINE", sCarrier, Nothing)
+        sTemp = objIni.GetIniString("AIRLINE", sCarrier, Nothing)
         CheckTwoLetter = ""
 
-        obj.Close()
+        objIni.Close()
 
         If sCarrier Is Nothing Then
             Exit Function
@@ -42,12 +42,12 @@ Module mdlMain
     End Function
 
     Public Function CheckThreeCode(ByVal sCarrier As String) As String
-        Dim obj As New CALPSLibrary.clsIni(gobjClApp.DriverFile)
+        Dim objIni As New CALPSLibrary.clsIni(gobjClApp.DriverFile)
         Dim sTemp As String
-        sTemp = obj.GetIniString("AIRLINECODE", sCarrier, Nothing)
+        sTemp = objIni.GetIniString("AIRLINECODE", sCarrier, Nothing)
         CheckThreeCode = ""
 
-        obj.Close()
+        objIni.Close()
 
         If sCarrier Is Nothing Then
             Exit Function
@@ -63,11 +63,11 @@ Module mdlMain
     End Function
 
     Public Function GetLogoFileTwoLetter(ByVal sCarrier As String) As String
-        Dim obj As New CALPSLibrary.clsIni(gobjClApp.DriverFile)
+        Dim objIni As New CALPSLibrary.clsIni(gobjClApp.DriverFile)
         Dim sTemp As String
-        sTemp = obj.GetIniString("AIRLINE", sCarrier, Nothing)
+        sTemp = objIni.GetIniString("AIRLINE", sCarrier, Nothing)
         GetLogoFileTwoLetter = ""
-        obj.Close()
+        objIni.Close()
 
         If sCarrier Is Nothing Then
             Exit Function
@@ -84,11 +84,11 @@ Module mdlMain
     End Function
 
     Public Function GetLogoFileThreeCode(ByVal sCarrier As String) As String
-        Dim obj As New CALPSLibrary.clsIni(gobjClApp.DriverFile)
+        Dim objIni As New CALPSLibrary.clsIni(gobjClApp.DriverFile)
         Dim sTemp As String
-        sTemp = obj.GetIniString("AIRLINECODE", sCarrier, Nothing)
+        sTemp = objIni.GetIniString("AIRLINECODE", sCarrier, Nothing)
         GetLogoFileThreeCode = ""
-        obj.Close()
+        objIni.Close()
 
         If sCarrier Is Nothing Then
             Exit Function
