@@ -903,7 +903,6 @@ Public Class FreightDataGridView
                     ' The stream is closed before File.Delete because the file cannot be deleted
                     ' while it is open.
                     objStream.Close()
-                    objStream = Nothing
                     File.Delete(gstrLocalAppPath & "\" & MSTR_SAVE_FDS)
                     Err.Clear()
                     Exit Sub
@@ -1705,7 +1704,6 @@ Public Class FreightDataGridView
         'NoneRegistとCancelが一致している場合のみTrue
         SetImportData = objProgress.Cancel = Cancel
         objProgress.Close()
-        objProgress = Nothing
 
         dgeDataGridViewEx.Visible = True
         Me.ResumeLayout(True)

@@ -259,7 +259,6 @@ Public Class clsXmlArrayList
             ' untouched. The path is stored only if this open succeeds.
             Dim st As New FileStream(strXmlPath, FileMode.OpenOrCreate)
             st.Close()
-            st = Nothing
             m_strXmlPath = strXmlPath
             Return True
         Catch ex As Exception

@@ -40,12 +40,10 @@ Public Class frmFavorites
             ' Subitem 1 holds the form and subitem 2 the label; ResetArrayList reads them back by
             ' these indexes.
             lstItem.SubItems.Add(lstItemSub)
-            lstItemSub = Nothing
 
             lstItemSub = New ListViewItem.ListViewSubItem
             lstItemSub.Text = fav.label
             lstItem.SubItems.Add(lstItemSub)
-            lstItemSub = Nothing
 
             ' "1" marks an entry whose tab opens at startup, shown as a ticked checkbox.
             If fav.defaultValue = "1" Then
@@ -72,7 +70,6 @@ Public Class frmFavorites
             End If
 
             Call frmMain.m_arList.Add(f)
-            f = Nothing
         Next
     End Sub
 

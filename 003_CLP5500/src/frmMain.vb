@@ -1557,7 +1557,6 @@ Public Class frmMain
         tsmItem = e.ClickedItem
 
         strText = tsmItem.Text
-        strText = strText
 
         ' Menu text equals the combo text because both are built by EditItemData, so the click
         ' selects the matching favourite.
