@@ -542,14 +542,14 @@ Public Class FreightDataGridView
             Try
                 ' For main types 1 and 2, focus on the first column jumps to the carrier or code
                 ' column chosen by AirlineMethod. For type 3 it always jumps to H/AWB No.
-                If mobjLabelItem.LabelMainType = 1 Or mobjLabelItem.LabelMainType = 2 Then
+                If mobjLabelItem.LabelMainType = EnumLabelItemType.Combi Or mobjLabelItem.LabelMainType = EnumLabelItemType.Mw Then
                     'シンガポール
                     If objPrintSetting.AirlineMethod = 0 And .CurrentCell.ColumnIndex = 0 Then
                         .CurrentCell = .Rows(.CurrentRow.Index).Cells(MSTR_AIRLINE)
                     ElseIf objPrintSetting.AirlineMethod = 1 And .CurrentCell.ColumnIndex = 0 Then
                         .CurrentCell = .Rows(.CurrentRow.Index).Cells(MSTR_AIRLINECODE)
                     End If
-                ElseIf objPrintSetting.LabelMainType = 3 Then
+                ElseIf objPrintSetting.LabelMainType = EnumLabelItemType.Hw Then
                     '紳士
                     .CurrentCell = .Rows(.CurrentRow.Index).Cells(MSTR_HAWBNO)
                 End If
@@ -585,7 +585,7 @@ Public Class FreightDataGridView
                 If e.KeyCode = Keys.Right _
                 Or (e.Shift = False And e.KeyCode = Keys.Tab) _
                 Or e.KeyCode = Keys.Enter Then
-                    If mobjLabelItem.LabelMainType = 3 Then
+                    If mobjLabelItem.LabelMainType = EnumLabelItemType.Hw Then
                         ' On the last row the next-row index is out of range and Item throws, so
                         ' the current row is used instead.
                         Try
@@ -829,33 +829,33 @@ Public Class FreightDataGridView
     Friend Sub SetDataGridView()
         With mobjLabelItem
             'キャリアロゴ
-            dgeDataGridViewEx.Columns(2).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(2).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'キャリア
-            dgeDataGridViewEx.Columns(3).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(3).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'キャリアコード
-            dgeDataGridViewEx.Columns(4).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(4).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'M/AWB No
-            dgeDataGridViewEx.Columns(5).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(5).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'M/仕向地
-            dgeDataGridViewEx.Columns(6).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(6).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'M/個数
-            dgeDataGridViewEx.Columns(7).Visible = (.LabelMainType = 1 Or .LabelMainType = 2) And .PrintSetting.EnabledPieces
+            dgeDataGridViewEx.Columns(7).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw) And .PrintSetting.EnabledPieces
             'House Name
-            dgeDataGridViewEx.Columns(8).Visible = (.LabelMainType = 1 Or .LabelMainType = 3) _
+            dgeDataGridViewEx.Columns(8).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) _
             And (.LabelSubType = 1 Or .LabelSubType = 4)
             'H/AWB No
-            dgeDataGridViewEx.Columns(9).Visible = .LabelMainType = 1 Or .LabelMainType = 3
+            dgeDataGridViewEx.Columns(9).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw
             'H/仕向地
-            dgeDataGridViewEx.Columns(10).Visible = .LabelMainType = 1 Or .LabelMainType = 3
+            dgeDataGridViewEx.Columns(10).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw
             '色分け
-            dgeDataGridViewEx.Columns(11).Visible = (.LabelMainType = 1 Or .LabelMainType = 3) And .PrintSetting.EnabledColor
+            dgeDataGridViewEx.Columns(11).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) And .PrintSetting.EnabledColor
             'H/個数
-            dgeDataGridViewEx.Columns(12).Visible = .LabelMainType = 1 Or .LabelMainType = 3
+            dgeDataGridViewEx.Columns(12).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw
             '分割搬入個数
-            dgeDataGridViewEx.Columns(13).Visible = (.LabelMainType = 1 Or .LabelMainType = 3) And .PrintSetting.EnabledDevPieces
+            dgeDataGridViewEx.Columns(13).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) And .PrintSetting.EnabledDevPieces
             'Piece No
             If Not mobjLabelItem.PrintSetting.Barcodes Is Nothing Then
-                dgeDataGridViewEx.Columns(14).Visible = (.LabelMainType = 1 Or .LabelMainType = 3) And .PrintSetting.Barcodes(6).Order >= 1
+                dgeDataGridViewEx.Columns(14).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) And .PrintSetting.Barcodes(6).Order >= 1
             Else
                 dgeDataGridViewEx.Columns(14).Visible = False
             End If
@@ -871,7 +871,7 @@ Public Class FreightDataGridView
 
             ' Sub types 1 and 4 allow 8 characters for H/AWB No, type 2 allows 12 and type 3
             ' allows 16. Any other sub type keeps the designer length of 8.
-            If .LabelMainType = 1 Or .LabelMainType = 3 Then
+            If .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw Then
                 'House AirWayBillNo
                 Select Case .LabelSubType
                     Case 1, 4

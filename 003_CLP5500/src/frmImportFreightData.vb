@@ -154,13 +154,13 @@ Public Class frmImportFreightData
         With Me.mobjLabelItem
 
 
-            Me.dgvMain.Rows(0).Visible = (.LabelMainType = 1) Or (.LabelMainType = 2) 'AirLine 'Master
-            Me.dgvMain.Rows(1).Visible = (.LabelMainType = 1) Or (.LabelMainType = 2) 'AirlineCode 'Master
-            Me.dgvMain.Rows(2).Visible = (.LabelMainType = 1) Or (.LabelMainType = 2) 'Master 'Master
-            Me.dgvMain.Rows(3).Visible = (.LabelMainType = 1) Or (.LabelMainType = 2) 'Destination1 'Master
+            Me.dgvMain.Rows(0).Visible = (.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Mw) 'AirLine 'Master
+            Me.dgvMain.Rows(1).Visible = (.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Mw) 'AirlineCode 'Master
+            Me.dgvMain.Rows(2).Visible = (.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Mw) 'Master 'Master
+            Me.dgvMain.Rows(3).Visible = (.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Mw) 'Destination1 'Master
             ' Any exception while reading PrintSetting hides the row instead of aborting the load.
             Try
-                Me.dgvMain.Rows(4).Visible = ((.LabelMainType = 1) Or (.LabelMainType = 2)) And (.PrintSetting.EnabledPieces = True) 'Pieces
+                Me.dgvMain.Rows(4).Visible = ((.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Mw)) And (.PrintSetting.EnabledPieces = True) 'Pieces
             Catch ex As Exception
                 Me.dgvMain.Rows(4).Visible = False
             End Try
@@ -170,26 +170,26 @@ Public Class frmImportFreightData
                 Me.dgvMain.Rows(5).Visible = False
             Else
                 Try
-                    Me.dgvMain.Rows(5).Visible = ((.LabelMainType = 1) Or (.LabelMainType = 3)) And (.PrintSetting.HouseName.Length > 0)  'HouseName 'House
+                    Me.dgvMain.Rows(5).Visible = ((.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Hw)) And (.PrintSetting.HouseName.Length > 0)  'HouseName 'House
                 Catch ex As Exception
                     Me.dgvMain.Rows(5).Visible = False
                 End Try
             End If
-            Me.dgvMain.Rows(6).Visible = (.LabelMainType = 1) Or (.LabelMainType = 3) 'HAWB 'House
-            Me.dgvMain.Rows(7).Visible = (.LabelMainType = 1) Or (.LabelMainType = 3) 'Destination2 'House
+            Me.dgvMain.Rows(6).Visible = (.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Hw) 'HAWB 'House
+            Me.dgvMain.Rows(7).Visible = (.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Hw) 'Destination2 'House
             Try
-                Me.dgvMain.Rows(8).Visible = ((.LabelMainType = 1) Or (.LabelMainType = 3)) And (.PrintSetting.EnabledColor = True) 'Color 'House　色分け
+                Me.dgvMain.Rows(8).Visible = ((.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Hw)) And (.PrintSetting.EnabledColor = True) 'Color 'House　色分け
             Catch ex As Exception
                 Me.dgvMain.Rows(8).Visible = False
             End Try
-            Me.dgvMain.Rows(9).Visible = (.LabelMainType = 1) Or (.LabelMainType = 3) 'HousePieces 'House
+            Me.dgvMain.Rows(9).Visible = (.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Hw) 'HousePieces 'House
             Try
-                Me.dgvMain.Rows(10).Visible = ((.LabelMainType = 1) Or (.LabelMainType = 3)) And (.PrintSetting.EnabledDevPieces = True) 'DevPieces 'House
+                Me.dgvMain.Rows(10).Visible = ((.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Hw)) And (.PrintSetting.EnabledDevPieces = True) 'DevPieces 'House
             Catch ex As Exception
                 Me.dgvMain.Rows(10).Visible = False
             End Try
             Try
-                Me.dgvMain.Rows(11).Visible = ((.LabelMainType = 1) Or (.LabelMainType = 3)) And (.PrintSetting.EnabledPieceNo = True) 'PieceNo 'House
+                Me.dgvMain.Rows(11).Visible = ((.LabelMainType = EnumLabelItemType.Combi) Or (.LabelMainType = EnumLabelItemType.Hw)) And (.PrintSetting.EnabledPieceNo = True) 'PieceNo 'House
             Catch ex As Exception
                 Me.dgvMain.Rows(11).Visible = False
             End Try
