@@ -328,7 +328,7 @@ Public Class FreightDataGridView
                 ' Sub type 1 applies the 8-character check, and sub type 4 checks any length
                 ' together with the House Name. Other sub types accept any value.
                 Select Case mobjLabelItem.LabelSubType
-                    Case 1
+                    Case enmSubTypeCargo.CargoHAWB
                         '通常
                         If mobjLabelItem.PrintSetting.CheckHAWBNo = True _
                         AndAlso Len(strValue) = 8 _
@@ -336,7 +336,7 @@ Public Class FreightDataGridView
                             MsgBox("House Air Waybill Numberが正しくありません。", MsgBoxStyle.Exclamation, Application.ProductName)
                             e.Cancel = True
                         End If
-                    Case 4
+                    Case enmSubTypeCargo.CargoHAWBALLCODE
                         If CheckSevenQUARARIA(strValue, dgeDataGridViewEx.Rows(e.RowIndex).Cells(MSTR_HOUSENAME).Value) = False Then
                             MsgBox("House Air Waybill Numberが正しくありません。", MsgBoxStyle.Exclamation)
                             e.Cancel = True
@@ -842,7 +842,7 @@ Public Class FreightDataGridView
             dgeDataGridViewEx.Columns(7).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw) And .PrintSetting.EnabledPieces
             'House Name
             dgeDataGridViewEx.Columns(8).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) _
-            And (.LabelSubType = 1 Or .LabelSubType = 4)
+            And (.LabelSubType = enmSubTypeCargo.CargoHAWB Or .LabelSubType = enmSubTypeCargo.CargoHAWBALLCODE)
             'H/AWB No
             dgeDataGridViewEx.Columns(9).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw
             'H/仕向地
@@ -874,11 +874,11 @@ Public Class FreightDataGridView
             If .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw Then
                 'House AirWayBillNo
                 Select Case .LabelSubType
-                    Case 1, 4
+                    Case enmSubTypeCargo.CargoHAWB, enmSubTypeCargo.CargoHAWBALLCODE
                         CType(dgeDataGridViewEx.Columns(9), DataGridViewTextBoxColumn).MaxInputLength = 8
-                    Case 2
+                    Case enmSubTypeCargo.ULDTagAL2M
                         CType(dgeDataGridViewEx.Columns(9), DataGridViewTextBoxColumn).MaxInputLength = 12
-                    Case 3
+                    Case enmSubTypeCargo.ULDTagAL2MALL
                         CType(dgeDataGridViewEx.Columns(9), DataGridViewTextBoxColumn).MaxInputLength = 16
                 End Select
 
