@@ -855,7 +855,7 @@ Public Class FreightDataGridView
             dgeDataGridViewEx.Columns(13).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) And .PrintSetting.EnabledDevPieces
             'Piece No
             If Not mobjLabelItem.PrintSetting.Barcodes Is Nothing Then
-                dgeDataGridViewEx.Columns(14).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) And .PrintSetting.Barcodes(6).Order >= 1
+                dgeDataGridViewEx.Columns(14).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) And .PrintSetting.Barcodes(CALPSLibrary.Barcode.enmBarcodes.PieceCount).Order >= 1
             Else
                 dgeDataGridViewEx.Columns(14).Visible = False
             End If
@@ -866,7 +866,7 @@ Public Class FreightDataGridView
                 ' This is the same Barcodes(6).Order >= 1 test that shows the Piece No column.
                 ' While it holds, the user cannot type the print count; it is set from Piece No
                 ' validation or by code.
-                dgeDataGridViewEx.Columns(16).ReadOnly = .PrintSetting.Barcodes(6).Order >= 1
+                dgeDataGridViewEx.Columns(16).ReadOnly = .PrintSetting.Barcodes(CALPSLibrary.Barcode.enmBarcodes.PieceCount).Order >= 1
             End If
 
             ' Sub types 1 and 4 allow 8 characters for H/AWB No, type 2 allows 12 and type 3
