@@ -36,11 +36,11 @@ Public Class frmInputSetting
         ' does nothing. Shell returns without waiting for the program. The path is quoted, so a
         ' folder name with spaces is not split.
         Select Case My.Settings.UsePrinterType
-            Case 1, 2           'D5500
+            Case App.LabelPrinters.D5500NE, App.LabelPrinters.D5500           'D5500
                 Shell("""" & gobjClApp.LBFolder & "\D5500llb.exe""", AppWinStyle.NormalFocus)
-            Case 3, 4           'LX760
+            Case App.LabelPrinters.LX760NE, App.LabelPrinters.LX760           'LX760
                 Shell("""" & gobjClApp.LBFolder & "\LX760LB.exe""", AppWinStyle.NormalFocus)
-            Case 5, 6           'P640
+            Case App.LabelPrinters.P640LNE, App.LabelPrinters.P640L           'P640
                 Shell("""" & gobjClApp.LBFolder & "\P640llbk.exe""", AppWinStyle.NormalFocus)
         End Select
     End Sub

@@ -247,10 +247,10 @@ Public Class frmMain
 
         ' A printer type of 0 means none has been chosen yet; holding Ctrl during start-up forces
         ' the choice again.
-        If gobjClApp.Printer = 0 Or My.Computer.Keyboard.CtrlKeyDown Then
+        If gobjClApp.Printer = App.LabelPrinters.None Or My.Computer.Keyboard.CtrlKeyDown Then
             With frmPrinter
                 .PrinterName = ""
-                .PrinterType = 0
+                .PrinterType = App.LabelPrinters.None
 
                 ' The blank first entry lets the dialog start with no printer chosen.
                 .cmbPrinter.Items.Add("")
@@ -930,19 +930,19 @@ Public Class frmMain
         Dim strPrinter As String
 
         Select Case My.Settings.UsePrinterType
-            Case 0
+            Case App.LabelPrinters.None
                 strPrinter = ""
-            Case 1
+            Case App.LabelPrinters.D5500NE
                 strPrinter = "Canon LX-D5500(NE)"
-            Case 2
+            Case App.LabelPrinters.D5500
                 strPrinter = "Canon LX-D5500"
-            Case 3
+            Case App.LabelPrinters.LX760NE
                 strPrinter = "Canon LX 760(NE)"
-            Case 4
+            Case App.LabelPrinters.LX760
                 strPrinter = "Canon LX 760"
-            Case 5
+            Case App.LabelPrinters.P640LNE
                 strPrinter = "CANON P-640L(NE) PRINTER"
-            Case 6
+            Case App.LabelPrinters.P640L
                 strPrinter = "CANON P-640L PRINTER"
             Case Else
                 strPrinter = ""

@@ -31,7 +31,7 @@ Public Class frmPrinter
         If Me.cmbPrinter.SelectedIndex >= 0 Then
             ' Type 1 is the driver shown as LX-D5500(NE). Every other value needs confirmation,
             ' including 0, which PrinterType holds until it is set or a listed driver is matched.
-            If mintPrinterType <> 1 Then
+            If mintPrinterType <> App.LabelPrinters.D5500NE Then
                 strMsg = "使用するプリンターを変更してよろしいですか?。" & vbCrLf & _
                             "変更するとラベルが正しく発行されなくなる可能性があります。"
                 ' vbDefaultButton2 makes Cancel the default, so pressing Enter does not accept a
