@@ -546,7 +546,7 @@ Public Class frmMain
     ''' </summary>
     Private Sub DrawFormItems()
         ' State 1 is FormWindowState.Minimized, so a window closed minimised reopens as Normal.
-        If My.Settings.MainWindowState = 1 Then
+        If My.Settings.MainWindowState = FormWindowState.Minimized Then
             Me.WindowState = FormWindowState.Normal
         Else
             Me.WindowState = CType(My.Settings.MainWindowState, FormWindowState)
