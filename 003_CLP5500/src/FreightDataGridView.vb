@@ -466,7 +466,7 @@ Public Class FreightDataGridView
 
                 With frmImportFreightData
                     .LabelItem = LabelItem
-                    .FileName = filePaths(FilePathIndex).ToString
+                    .FileName = filePaths(FilePathIndex)
 
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
 
@@ -474,7 +474,7 @@ Public Class FreightDataGridView
                         Me.UseWaitCursor = True
 
                         'CSVファイルをインポート
-                        FreightData = ImportFreightData(filePaths(FilePathIndex).ToString)
+                        FreightData = ImportFreightData(filePaths(FilePathIndex))
 
                         '読み込みに失敗した場合
                         If FreightData Is Nothing Then
