@@ -1093,7 +1093,7 @@ Public Class frmMain
 
         Dim itmFavorite As New favorite
         Dim intCount As Object
-        Dim newTextBox As String
+        Dim strTxtItem As String
 
         '新しくXML classを作る
         '-- アイテムに入れる値をset
@@ -1106,12 +1106,12 @@ Public Class frmMain
         intCount = Me.m_arList.Add(itmFavorite)
         ' The menu and combo get the entry only when Add returns a value above zero.
         If intCount > 0 Then
-            newTextBox = EditItemData(itmFavorite)
-            mnuFavorites.DropDownItems.Add(newTextBox)
+            strTxtItem = EditItemData(itmFavorite)
+            mnuFavorites.DropDownItems.Add(strTxtItem)
             ' The "FavoritesItem" prefix plus the shown text is the key that tsbDelete_Click
             ' removes by and the prefix ClrDropDownItems looks for.
-            mnuFavorites.DropDownItems(mnuFavorites.DropDownItems.Count - 1).Name = "FavoritesItem" + newTextBox
-            Me.tscFavorites.Items.Add(newTextBox)
+            mnuFavorites.DropDownItems(mnuFavorites.DropDownItems.Count - 1).Name = "FavoritesItem" + strTxtItem
+            Me.tscFavorites.Items.Add(strTxtItem)
         End If
 
     End Sub
