@@ -1288,11 +1288,11 @@ Public Class frmMain
 
     Private Sub mnuDevelopmentExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDevelopmentExport.Click
         Dim objForwarder As CALPSLibrary.Forwarder
-        Dim xsXmlSerializerPrinterInfo As System.Xml.Serialization.XmlSerializer
+        Dim xsXmlSerializerForwarder As System.Xml.Serialization.XmlSerializer
         Dim fldExportData As New SaveFileDialog
         Dim fsFile As System.IO.FileStream
 
-        xsXmlSerializerPrinterInfo = _
+        xsXmlSerializerForwarder = _
             New System.Xml.Serialization.XmlSerializer(GetType(Forwarder))
 
         ' Forwarders is indexed from 1, hence the + 1. This assumes the sorted entries of tscForm
@@ -1311,7 +1311,7 @@ Public Class frmMain
                 ' FileMode.Create replaces an existing file of the same name.
                 fsFile = New System.IO.FileStream(.FileName, System.IO.FileMode.Create)
 
-                xsXmlSerializerPrinterInfo.Serialize(fsFile, objForwarder)
+                xsXmlSerializerForwarder.Serialize(fsFile, objForwarder)
                 fsFile.Close()
 
             End If
