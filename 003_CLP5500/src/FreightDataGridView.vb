@@ -328,7 +328,7 @@ Public Class FreightDataGridView
                 ' Sub type 1 applies the 8-character check, and sub type 4 checks any length
                 ' together with the House Name. Other sub types accept any value.
                 Select Case mobjLabelItem.LabelSubType
-                    Case 1
+                    Case enmSubTypeCargo.CargoHAWB
                         '通常
                         If mobjLabelItem.PrintSetting.CheckHAWBNo = True _
                         AndAlso Len(strValue) = 8 _
@@ -336,7 +336,7 @@ Public Class FreightDataGridView
                             MsgBox("House Air Waybill Numberが正しくありません。", MsgBoxStyle.Exclamation, Application.ProductName)
                             e.Cancel = True
                         End If
-                    Case 4
+                    Case enmSubTypeCargo.CargoHAWBALLCODE
                         If CheckSevenQUARARIA(strValue, dgeDataGridViewEx.Rows(e.RowIndex).Cells(MSTR_HOUSENAME).Value) = False Then
                             MsgBox("House Air Waybill Numberが正しくありません。", MsgBoxStyle.Exclamation)
                             e.Cancel = True
@@ -466,7 +466,7 @@ Public Class FreightDataGridView
 
                 With frmImportFreightData
                     .LabelItem = LabelItem
-                    .FileName = filePaths(FilePathIndex).ToString
+                    .FileName = filePaths(FilePathIndex)
 
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
 
@@ -474,7 +474,7 @@ Public Class FreightDataGridView
                         Me.UseWaitCursor = True
 
                         'CSVファイルをインポート
-                        FreightData = ImportFreightData(filePaths(FilePathIndex).ToString)
+                        FreightData = ImportFreightData(filePaths(FilePathIndex))
 
                         '読み込みに失敗した場合
                         If FreightData Is Nothing Then
@@ -542,14 +542,14 @@ Public Class FreightDataGridView
             Try
                 ' For main types 1 and 2, focus on the first column jumps to the carrier or code
                 ' column chosen by AirlineMethod. For type 3 it always jumps to H/AWB No.
-                If mobjLabelItem.LabelMainType = 1 Or mobjLabelItem.LabelMainType = 2 Then
+                If mobjLabelItem.LabelMainType = EnumLabelItemType.Combi Or mobjLabelItem.LabelMainType = EnumLabelItemType.Mw Then
                     'シンガポール
                     If objPrintSetting.AirlineMethod = 0 And .CurrentCell.ColumnIndex = 0 Then
                         .CurrentCell = .Rows(.CurrentRow.Index).Cells(MSTR_AIRLINE)
                     ElseIf objPrintSetting.AirlineMethod = 1 And .CurrentCell.ColumnIndex = 0 Then
                         .CurrentCell = .Rows(.CurrentRow.Index).Cells(MSTR_AIRLINECODE)
                     End If
-                ElseIf objPrintSetting.LabelMainType = 3 Then
+                ElseIf objPrintSetting.LabelMainType = EnumLabelItemType.Hw Then
                     '紳士
                     .CurrentCell = .Rows(.CurrentRow.Index).Cells(MSTR_HAWBNO)
                 End If
@@ -585,7 +585,7 @@ Public Class FreightDataGridView
                 If e.KeyCode = Keys.Right _
                 Or (e.Shift = False And e.KeyCode = Keys.Tab) _
                 Or e.KeyCode = Keys.Enter Then
-                    If mobjLabelItem.LabelMainType = 3 Then
+                    If mobjLabelItem.LabelMainType = EnumLabelItemType.Hw Then
                         ' On the last row the next-row index is out of range and Item throws, so
                         ' the current row is used instead.
                         Try
@@ -659,7 +659,7 @@ Public Class FreightDataGridView
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub dgeDataGridViewEx_RowsAdded1(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles dgeDataGridViewEx.RowsAdded
+    Private Sub dgeDataGridViewEx_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles dgeDataGridViewEx.RowsAdded
         ' The last row is the new-row placeholder, which receives the status images, the unknown
         ' logo and the default house name. The first placeholder (RowCount 1) is left alone.
         If sender.RowCount > 1 Then
@@ -829,33 +829,33 @@ Public Class FreightDataGridView
     Friend Sub SetDataGridView()
         With mobjLabelItem
             'キャリアロゴ
-            dgeDataGridViewEx.Columns(2).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(2).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'キャリア
-            dgeDataGridViewEx.Columns(3).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(3).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'キャリアコード
-            dgeDataGridViewEx.Columns(4).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(4).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'M/AWB No
-            dgeDataGridViewEx.Columns(5).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(5).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'M/仕向地
-            dgeDataGridViewEx.Columns(6).Visible = .LabelMainType = 1 Or .LabelMainType = 2
+            dgeDataGridViewEx.Columns(6).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw
             'M/個数
-            dgeDataGridViewEx.Columns(7).Visible = (.LabelMainType = 1 Or .LabelMainType = 2) And .PrintSetting.EnabledPieces
+            dgeDataGridViewEx.Columns(7).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Mw) And .PrintSetting.EnabledPieces
             'House Name
-            dgeDataGridViewEx.Columns(8).Visible = (.LabelMainType = 1 Or .LabelMainType = 3) _
-            And (.LabelSubType = 1 Or .LabelSubType = 4)
+            dgeDataGridViewEx.Columns(8).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) _
+            And (.LabelSubType = enmSubTypeCargo.CargoHAWB Or .LabelSubType = enmSubTypeCargo.CargoHAWBALLCODE)
             'H/AWB No
-            dgeDataGridViewEx.Columns(9).Visible = .LabelMainType = 1 Or .LabelMainType = 3
+            dgeDataGridViewEx.Columns(9).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw
             'H/仕向地
-            dgeDataGridViewEx.Columns(10).Visible = .LabelMainType = 1 Or .LabelMainType = 3
+            dgeDataGridViewEx.Columns(10).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw
             '色分け
-            dgeDataGridViewEx.Columns(11).Visible = (.LabelMainType = 1 Or .LabelMainType = 3) And .PrintSetting.EnabledColor
+            dgeDataGridViewEx.Columns(11).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) And .PrintSetting.EnabledColor
             'H/個数
-            dgeDataGridViewEx.Columns(12).Visible = .LabelMainType = 1 Or .LabelMainType = 3
+            dgeDataGridViewEx.Columns(12).Visible = .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw
             '分割搬入個数
-            dgeDataGridViewEx.Columns(13).Visible = (.LabelMainType = 1 Or .LabelMainType = 3) And .PrintSetting.EnabledDevPieces
+            dgeDataGridViewEx.Columns(13).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) And .PrintSetting.EnabledDevPieces
             'Piece No
             If Not mobjLabelItem.PrintSetting.Barcodes Is Nothing Then
-                dgeDataGridViewEx.Columns(14).Visible = (.LabelMainType = 1 Or .LabelMainType = 3) And .PrintSetting.Barcodes(6).Order >= 1
+                dgeDataGridViewEx.Columns(14).Visible = (.LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw) And .PrintSetting.Barcodes(CALPSLibrary.Barcode.enmBarcodes.PieceCount).Order >= 1
             Else
                 dgeDataGridViewEx.Columns(14).Visible = False
             End If
@@ -866,19 +866,19 @@ Public Class FreightDataGridView
                 ' This is the same Barcodes(6).Order >= 1 test that shows the Piece No column.
                 ' While it holds, the user cannot type the print count; it is set from Piece No
                 ' validation or by code.
-                dgeDataGridViewEx.Columns(16).ReadOnly = .PrintSetting.Barcodes(6).Order >= 1
+                dgeDataGridViewEx.Columns(16).ReadOnly = .PrintSetting.Barcodes(CALPSLibrary.Barcode.enmBarcodes.PieceCount).Order >= 1
             End If
 
             ' Sub types 1 and 4 allow 8 characters for H/AWB No, type 2 allows 12 and type 3
             ' allows 16. Any other sub type keeps the designer length of 8.
-            If .LabelMainType = 1 Or .LabelMainType = 3 Then
+            If .LabelMainType = EnumLabelItemType.Combi Or .LabelMainType = EnumLabelItemType.Hw Then
                 'House AirWayBillNo
                 Select Case .LabelSubType
-                    Case 1, 4
+                    Case enmSubTypeCargo.CargoHAWB, enmSubTypeCargo.CargoHAWBALLCODE
                         CType(dgeDataGridViewEx.Columns(9), DataGridViewTextBoxColumn).MaxInputLength = 8
-                    Case 2
+                    Case enmSubTypeCargo.ULDTagAL2M
                         CType(dgeDataGridViewEx.Columns(9), DataGridViewTextBoxColumn).MaxInputLength = 12
-                    Case 3
+                    Case enmSubTypeCargo.ULDTagAL2MALL
                         CType(dgeDataGridViewEx.Columns(9), DataGridViewTextBoxColumn).MaxInputLength = 16
                 End Select
 
@@ -903,7 +903,6 @@ Public Class FreightDataGridView
                     ' The stream is closed before File.Delete because the file cannot be deleted
                     ' while it is open.
                     objStream.Close()
-                    objStream = Nothing
                     File.Delete(gstrLocalAppPath & "\" & MSTR_SAVE_FDS)
                     Err.Clear()
                     Exit Sub
@@ -1705,7 +1704,6 @@ Public Class FreightDataGridView
         'NoneRegistとCancelが一致している場合のみTrue
         SetImportData = objProgress.Cancel = Cancel
         objProgress.Close()
-        objProgress = Nothing
 
         dgeDataGridViewEx.Visible = True
         Me.ResumeLayout(True)

@@ -40,12 +40,10 @@ Public Class frmFavorites
             ' Subitem 1 holds the form and subitem 2 the label; ResetArrayList reads them back by
             ' these indexes.
             lstItem.SubItems.Add(lstItemSub)
-            lstItemSub = Nothing
 
             lstItemSub = New ListViewItem.ListViewSubItem
             lstItemSub.Text = fav.label
             lstItem.SubItems.Add(lstItemSub)
-            lstItemSub = Nothing
 
             ' "1" marks an entry whose tab opens at startup, shown as a ticked checkbox.
             If fav.defaultValue = "1" Then
@@ -72,7 +70,6 @@ Public Class frmFavorites
             End If
 
             Call frmMain.m_arList.Add(f)
-            f = Nothing
         Next
     End Sub
 
@@ -87,10 +84,10 @@ Public Class frmFavorites
         Next
         ' Row 0 cannot move up.
         If select_index > 0 AndAlso select_index < lvwFavorites.Items.Count Then
-            Dim obj As ListViewItem = lvwFavorites.Items(select_index)
+            Dim lstItem As ListViewItem = lvwFavorites.Items(select_index)
             ' The same item object is reinserted, so its subitems and checked state move with it.
             lvwFavorites.Items.RemoveAt(select_index)
-            lvwFavorites.Items.Insert(select_index - 1, obj)
+            lvwFavorites.Items.Insert(select_index - 1, lstItem)
         End If
     End Sub
 
@@ -104,9 +101,9 @@ Public Class frmFavorites
         Next
         ' Nothing selected gives Items.Count and the last row gives Count - 1; neither moves.
         If select_index < lvwFavorites.Items.Count - 1 Then
-            Dim obj As ListViewItem = lvwFavorites.Items(select_index)
+            Dim lstItem As ListViewItem = lvwFavorites.Items(select_index)
             lvwFavorites.Items.RemoveAt(select_index)
-            lvwFavorites.Items.Insert(select_index + 1, obj)
+            lvwFavorites.Items.Insert(select_index + 1, lstItem)
         End If
     End Sub
 

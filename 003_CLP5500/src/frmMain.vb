@@ -28,12 +28,12 @@ Public Class frmMain
     ''' <summary>
     ''' Name under which each tab page's grid is looked up in its Controls.
     ''' </summary>
-    Private Const MSRT_FDGV = "FreightDataGridView"
+    Private Const MSTR_FDGV = "FreightDataGridView"
 
     ''' <summary>
     ''' Separator in tab captions and favourite texts. Readers split on "/" alone and trim.
     ''' </summary>
-    Private Const MSTR_LABEL_SPRIT = " / "
+    Private Const MSTR_LABEL_SPLIT = " / "
     ''' <summary>
     ''' Names favorite as the element type when m_arList is serialised.
     ''' </summary>
@@ -62,7 +62,6 @@ Public Class frmMain
     ''' favourites. Closing here on failure ends the application through FormClosed.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Const ADD_FDGV = "ADD_ITEM"
 
         Dim intCount As Integer = 0
 
@@ -153,9 +152,9 @@ Public Class frmMain
             ' Loading the favourites selected every default entry in turn, so the last one is
             ' showing. This reselects the first default entry returned by SetXmlItemData.
             tscFavorites.SelectedIndex = intCount
-            ' Controls(MSRT_FDGV) finds the grid by its Name, so the grid must carry that Name for
+            ' Controls(MSTR_FDGV) finds the grid by its Name, so the grid must carry that Name for
             ' this and every other lookup.
-            tabMain.TabPages(0).Controls(MSRT_FDGV).Focus()
+            tabMain.TabPages(0).Controls(MSTR_FDGV).Focus()
         Else
             With pctHowto
                 Try
@@ -178,7 +177,7 @@ Public Class frmMain
         ' Pages are removed from the last index down, so each removal leaves the indexes still to
         ' visit unchanged.
         For intCount = tabMain.TabPages.Count - 1 To 0 Step -1
-            tabMain.TabPages(intCount).Controls(MSRT_FDGV).Dispose()
+            tabMain.TabPages(intCount).Controls(MSTR_FDGV).Dispose()
             tabMain.TabPages.Remove(tabMain.TabPages(intCount))
         Next
 
@@ -248,10 +247,10 @@ Public Class frmMain
 
         ' A printer type of 0 means none has been chosen yet; holding Ctrl during start-up forces
         ' the choice again.
-        If gobjClApp.Printer = 0 Or My.Computer.Keyboard.CtrlKeyDown Then
+        If gobjClApp.Printer = App.LabelPrinters.None Or My.Computer.Keyboard.CtrlKeyDown Then
             With frmPrinter
                 .PrinterName = ""
-                .PrinterType = 0
+                .PrinterType = App.LabelPrinters.None
 
                 ' The blank first entry lets the dialog start with no printer chosen.
                 .cmbPrinter.Items.Add("")
@@ -433,8 +432,8 @@ Public Class frmMain
 
             '-- 表示を更新
             strTabPageName = tscRequest.Text.Substring(0, InStr(tscRequest.Text, " ") - 1) & _
-                            MSTR_LABEL_SPRIT & tscForm.Text.Substring(0, InStr(tscForm.Text, " ") - 1) & _
-                            MSTR_LABEL_SPRIT & tscLabel.Text
+                            MSTR_LABEL_SPLIT & tscForm.Text.Substring(0, InStr(tscForm.Text, " ") - 1) & _
+                            MSTR_LABEL_SPLIT & tscLabel.Text
 
             ' The page name built above keeps only the code before the first space of each "Code
             ' Name" entry. For example, "ABC  Some Name", "XYZ  Other" and label "Label1" give
@@ -458,7 +457,7 @@ Public Class frmMain
             End With
 
             ' 既にあるタブにはグリッドを重ねて作らない
-            If tbpFreightData.Controls(MSRT_FDGV) Is Nothing Then
+            If tbpFreightData.Controls(MSTR_FDGV) Is Nothing Then
             With dgeFreightDataGridView
                 objLabelItem = gobjClApp.LabelItems(intCount + 1)
                 ' The label item receives the start-up driver file and label folder before it goes
@@ -547,7 +546,7 @@ Public Class frmMain
     ''' </summary>
     Private Sub DrawFormItems()
         ' State 1 is FormWindowState.Minimized, so a window closed minimised reopens as Normal.
-        If My.Settings.MainWindowState = 1 Then
+        If My.Settings.MainWindowState = FormWindowState.Minimized Then
             Me.WindowState = FormWindowState.Normal
         Else
             Me.WindowState = CType(My.Settings.MainWindowState, FormWindowState)
@@ -580,7 +579,7 @@ Public Class frmMain
         Dim dgeFreightDataGridView As FreightDataGridView
 
         For intCount = 0 To tabMain.TabPages.Count - 1
-            dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSRT_FDGV), FreightDataGridView)
+            dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSTR_FDGV), FreightDataGridView)
 
             dgeFreightDataGridView.FreightDataFont = My.Settings.FreightDataFont
             dgeFreightDataGridView.ForeColor = My.Settings.FreightDataForeColor
@@ -828,7 +827,7 @@ Public Class frmMain
                         Application.DoEvents()
 
                         ' The import always targets the grid of the selected tab.
-                        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSRT_FDGV), FreightDataGridView)
+                        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSTR_FDGV), FreightDataGridView)
                         arrImportData = dgeFreightDataGridView.ImportFreightData(fldImportDataFileDialog.FileName)
 
                         ' With a header row, one entry (or none) means the file held only the header;
@@ -885,7 +884,7 @@ Public Class frmMain
 
                         strTitle = .GetHeaderTitle()
                         UseWaitCursor = True
-                        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSRT_FDGV), FreightDataGridView)
+                        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSTR_FDGV), FreightDataGridView)
                         dgeFreightDataGridView.ExportFreightData(fldExportDataFileDialog.FileName, strTitle, .chkHeader.Checked)
                         UseWaitCursor = False
 
@@ -931,19 +930,19 @@ Public Class frmMain
         Dim strPrinter As String
 
         Select Case My.Settings.UsePrinterType
-            Case 0
+            Case App.LabelPrinters.None
                 strPrinter = ""
-            Case 1
+            Case App.LabelPrinters.D5500NE
                 strPrinter = "Canon LX-D5500(NE)"
-            Case 2
+            Case App.LabelPrinters.D5500
                 strPrinter = "Canon LX-D5500"
-            Case 3
+            Case App.LabelPrinters.LX760NE
                 strPrinter = "Canon LX 760(NE)"
-            Case 4
+            Case App.LabelPrinters.LX760
                 strPrinter = "Canon LX 760"
-            Case 5
+            Case App.LabelPrinters.P640LNE
                 strPrinter = "CANON P-640L(NE) PRINTER"
-            Case 6
+            Case App.LabelPrinters.P640L
                 strPrinter = "CANON P-640L PRINTER"
             Case Else
                 strPrinter = ""
@@ -955,7 +954,7 @@ Public Class frmMain
             Exit Sub
         End If
 
-        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSRT_FDGV), FreightDataGridView)
+        dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(tabMain.SelectedIndex).Controls(MSTR_FDGV), FreightDataGridView)
 
         ' Every row is checked before anything prints. A single row whose PrintTarget1 Tag is "0"
         ' stops the whole run, and no label is sent.
@@ -1006,7 +1005,7 @@ Public Class frmMain
         ' Favourite text is "code / code / label", so request and form are matched on their
         ' leading characters and the label exactly. When prefixes are equal, the first entry in
         ' sorted order wins.
-        Dim strValue As String() = Split(tscFavorites.Text, MSTR_LABEL_SPRIT)
+        Dim strValue As String() = Split(tscFavorites.Text, MSTR_LABEL_SPLIT)
 
         ' Mono は選択中の項目を削除したときにも -1 でここを呼ぶ（Windows は呼ばない）。
         If tscFavorites.SelectedIndex < 0 Then Exit Sub
@@ -1094,7 +1093,7 @@ Public Class frmMain
 
         Dim itmFavorite As New favorite
         Dim intCount As Object
-        Dim newTextBox As String
+        Dim strTxtItem As String
 
         '新しくXML classを作る
         '-- アイテムに入れる値をset
@@ -1107,12 +1106,12 @@ Public Class frmMain
         intCount = Me.m_arList.Add(itmFavorite)
         ' The menu and combo get the entry only when Add returns a value above zero.
         If intCount > 0 Then
-            newTextBox = EditItemData(itmFavorite)
-            mnuFavorites.DropDownItems.Add(newTextBox)
+            strTxtItem = EditItemData(itmFavorite)
+            mnuFavorites.DropDownItems.Add(strTxtItem)
             ' The "FavoritesItem" prefix plus the shown text is the key that tsbDelete_Click
             ' removes by and the prefix ClrDropDownItems looks for.
-            mnuFavorites.DropDownItems(mnuFavorites.DropDownItems.Count - 1).Name = "FavoritesItem" + newTextBox
-            Me.tscFavorites.Items.Add(newTextBox)
+            mnuFavorites.DropDownItems(mnuFavorites.DropDownItems.Count - 1).Name = "FavoritesItem" + strTxtItem
+            Me.tscFavorites.Items.Add(strTxtItem)
         End If
 
     End Sub
@@ -1212,7 +1211,7 @@ Public Class frmMain
 
                 For intCount = 0 To tabMain.TabPages.Count - 1
                     ' Option changes apply to every open tab, not only to new ones.
-                    dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSRT_FDGV), FreightDataGridView)
+                    dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSTR_FDGV), FreightDataGridView)
                     dgeFreightDataGridView.UpperItems = My.Settings.UpperItems
                     dgeFreightDataGridView.DefaultPrintValue = My.Settings.DefaultPrintValue
                     dgeFreightDataGridView.EnabledUnknownCarrier = My.Settings.EnabledUnknownCarrier
@@ -1289,11 +1288,11 @@ Public Class frmMain
 
     Private Sub mnuDevelopmentExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDevelopmentExport.Click
         Dim objForwarder As CALPSLibrary.Forwarder
-        Dim xsXmlSerializerPrinterInfo As System.Xml.Serialization.XmlSerializer
+        Dim xsXmlSerializerForwarder As System.Xml.Serialization.XmlSerializer
         Dim fldExportData As New SaveFileDialog
         Dim fsFile As System.IO.FileStream
 
-        xsXmlSerializerPrinterInfo = _
+        xsXmlSerializerForwarder = _
             New System.Xml.Serialization.XmlSerializer(GetType(Forwarder))
 
         ' Forwarders is indexed from 1, hence the + 1. This assumes the sorted entries of tscForm
@@ -1312,7 +1311,7 @@ Public Class frmMain
                 ' FileMode.Create replaces an existing file of the same name.
                 fsFile = New System.IO.FileStream(.FileName, System.IO.FileMode.Create)
 
-                xsXmlSerializerPrinterInfo.Serialize(fsFile, objForwarder)
+                xsXmlSerializerForwarder.Serialize(fsFile, objForwarder)
                 fsFile.Close()
 
             End If
@@ -1431,7 +1430,7 @@ Public Class frmMain
             Dim dgeFreightDataGridView As FreightDataGridView
 
             For intCount = 0 To tabMain.TabPages.Count - 1
-                dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSRT_FDGV), FreightDataGridView)
+                dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSTR_FDGV), FreightDataGridView)
 
                 dgeFreightDataGridView.FreightDataFont = My.Settings.FreightDataFont
                 dgeFreightDataGridView.ForeColor = My.Settings.FreightDataForeColor
@@ -1453,7 +1452,7 @@ Public Class frmMain
             Dim dgeFreightDataGridView As FreightDataGridView
 
             For intCount = 0 To tabMain.TabPages.Count - 1
-                dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSRT_FDGV), FreightDataGridView)
+                dgeFreightDataGridView = DirectCast(tabMain.TabPages.Item(intCount).Controls(MSTR_FDGV), FreightDataGridView)
 
                 dgeFreightDataGridView.CellBackColor = My.Settings.ColorBody
 
@@ -1558,7 +1557,6 @@ Public Class frmMain
         tsmItem = e.ClickedItem
 
         strText = tsmItem.Text
-        strText = strText
 
         ' Menu text equals the combo text because both are built by EditItemData, so the click
         ' selects the matching favourite.
@@ -1626,8 +1624,8 @@ Public Class frmMain
         Next
 
         For intCount = 0 To stXml.Length - 1
-            strTitle = stXml(intCount).Request.Substring(0, 3) & MSTR_LABEL_SPRIT
-            strTitle = strTitle & stXml(intCount).Form.Substring(0, 3) & MSTR_LABEL_SPRIT
+            strTitle = stXml(intCount).Request.Substring(0, 3) & MSTR_LABEL_SPLIT
+            strTitle = strTitle & stXml(intCount).Form.Substring(0, 3) & MSTR_LABEL_SPLIT
             strTitle = strTitle & stXml(intCount).Label
             Me.mnuFavorites.DropDownItems.Add(strTitle)
             ' These names carry the "ADD_ITEM" prefix, not "FavoritesItem", so ClrDropDownItems
@@ -1685,8 +1683,8 @@ Public Class frmMain
     Private Function EditItemData(ByVal item As favorite) As String
         Dim strText As String = ""
 
-        strText = strText & item.request.Substring(0, 3) & MSTR_LABEL_SPRIT
-        strText = strText & item.form.Substring(0, 3) & MSTR_LABEL_SPRIT
+        strText = strText & item.request.Substring(0, 3) & MSTR_LABEL_SPLIT
+        strText = strText & item.form.Substring(0, 3) & MSTR_LABEL_SPLIT
         strText = strText & item.label
 
         Return strText
