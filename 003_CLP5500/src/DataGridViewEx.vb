@@ -60,9 +60,8 @@ Partial Public Class DataGridViewEx
     ''' カレント行が別の行に移った時に、離れた行の RowValidated を発生させる。
     ''' </summary>
     Private mintLeftRow As Integer = -1
-    Private Shared ReadOnly mblnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Protected Overrides Sub OnRowEnter(ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
-        If mblnMono AndAlso mintLeftRow >= 0 _
+        If gblnMono AndAlso mintLeftRow >= 0 _
         AndAlso mintLeftRow <> e.RowIndex AndAlso mintLeftRow < RowCount Then
             OnRowValidated(New System.Windows.Forms.DataGridViewCellEventArgs(0, mintLeftRow))
         End If
@@ -77,7 +76,7 @@ Partial Public Class DataGridViewEx
     ''' Windows と同じく先に RowsAdded を発生させる。
     ''' </summary>
     Protected Overrides Sub OnCellEndEdit(ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
-        If mblnMono AndAlso IsHandleCreated Then
+        If gblnMono AndAlso IsHandleCreated Then
             Dim blnNewRow As Boolean = e.RowIndex = NewRowIndex
             BeginInvoke(New Action(Sub()
                                        If blnNewRow Then OnRowsAdded(New System.Windows.Forms.DataGridViewRowsAddedEventArgs(NewRowIndex, 1))

@@ -672,7 +672,7 @@ Public Class FreightDataGridView
     ''' 作り直した新しい行に初期値を設定する。
     ''' </summary>
     Private Sub dgeDataGridViewEx_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgeDataGridViewEx.HandleCreated
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then dgeDataGridViewEx.BeginInvoke(New Action(Sub() InitializeFreightData(dgeDataGridViewEx.NewRowIndex)))
+        If gblnMono Then dgeDataGridViewEx.BeginInvoke(New Action(Sub() InitializeFreightData(dgeDataGridViewEx.NewRowIndex)))
     End Sub
 
     ''' <summary>

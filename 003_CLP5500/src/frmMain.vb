@@ -898,7 +898,7 @@ Public Class frmMain
 
     Private Sub tsbCloseTab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCloseTab.Click
         ' Disposing the page removes it from tabMain and raises ControlRemoved.
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+        If gblnMono Then
             ' Mono のタブコントロールは、選択中のページを外しても残るページを表示せず、フォーカスのある
             ' ページでは例外になり、ControlRemoved を外した後のページ数で呼ぶ。Windows と同じく先頭に
             ' 残るタブを先に選び、フォーカスをページの外に出してから外す。

@@ -18,6 +18,10 @@ Module mdlMain
     ''' </summary>
     Public gstrLocalAppPath As String = gstrLocalApplicationData & "\CLP5500"
     Public gintUsePrinterType As Integer
+    ''' <summary>
+    ''' True under Mono, whose Windows Forms some of the code works around.
+    ''' </summary>
+    Public ReadOnly gblnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
 
     Public Function CheckTwoLetter(ByVal sCarrier As String) As String
         Dim objIni As New CALPSLibrary.clsIni(gobjClApp.DriverFile)
